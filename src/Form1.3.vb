@@ -1,0 +1,45 @@
+Partial Public Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CheckBox1过虑重启记录 As System.Windows.Forms.CheckBox
+    Friend WithEvents DefaultTextColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ComboBox1叮咚 As System.Windows.Forms.ComboBox
+
+    ''' <summary>
+    ''' Returns one local address of this host as text, or Nothing when the lookup fails, since the
+    ''' Catch path never assigns the result.
+    ''' </summary>
+    Private Shared Function GetLocalIpAddress() As String
+        Try
+            Dim hostName As String = System.Net.Dns.GetHostName
+            Dim iPHostEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(hostName)
+            If iPHostEntry.AddressList.Length > 1 Then
+                ' The seed is 15 characters long, so only addresses shorter than 15 characters can
+                ' replace it. If every address is 15 or more characters, this seed string itself
+                ' is returned.
+                Dim address As String = "255.255.255.255"
+                Dim iPAddress() As System.Net.IPAddress = iPHostEntry.AddressList
+                Dim iPAddress2 As System.Net.IPAddress
+
+                For Each iPAddress2 In iPAddress
+                    ' The comparison is strict, so among addresses of equal length the first one
+                    ' in AddressList is kept.
+                    If iPAddress2.ToString.Length < address.Length Then
+                        address = iPAddress2.ToString
+                    End If
+                Next
+
+                GetLocalIpAddress = address
+            Else
+                ' This branch also covers an empty AddressList. Index 0 then throws, and the Catch
+                ' below handles it.
+                GetLocalIpAddress = iPHostEntry.AddressList(0).ToString
+            End If
+        Catch ex As Exception
+            ' The exception is handled here rather than rethrown, so callers must be ready for a
+            ' Nothing result.
+            AppUtilities.smethod_7(ex)
+        End Try
+    End Function
+
+End Class
