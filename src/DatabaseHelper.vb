@@ -37,8 +37,8 @@ Module DatabaseHelper
         Catch ex As Exception
             ' On failure the SQL and the error are logged and an empty table is returned, so
             ' callers cannot tell an error from a query with no rows.
-            ErrorLogger.LogSql(SQL)
-            ErrorLogger.AddToLog(ex)
+            AppUtilities.程序日志(SQL)
+            AppUtilities.程序日志(ex)
             Return New DataTable
         End Try
     End Function
@@ -56,8 +56,8 @@ Module DatabaseHelper
             Return True
         Catch ex As Exception
             ' Returns False only when opening or executing throws.
-            ErrorLogger.LogSql(SQL)
-            ErrorLogger.AddToLog(ex)
+            AppUtilities.程序日志(SQL)
+            AppUtilities.程序日志(ex)
             Return False
         End Try
     End Function
@@ -90,8 +90,8 @@ Module DatabaseHelper
                 Return 0
             End If
         Catch ex As Exception
-            ErrorLogger.LogSql(sql)
-            ErrorLogger.AddToLog(ex)
+            AppUtilities.程序日志(sql)
+            AppUtilities.程序日志(ex)
             Return 0
         End Try
     End Function

@@ -121,7 +121,7 @@ Partial Public Class Form1
         Me.TickTimer = New System.Windows.Forms.Timer(Me._components)
         Me.TrayIcon = New System.Windows.Forms.NotifyIcon(Me._components)
         Me.ScanTimer = New System.Windows.Forms.Timer(Me._components)
-        Me.ToolTip = New System.Windows.Forms.ToolTip(Me._components)
+        Me.TipToolTip = New System.Windows.Forms.ToolTip(Me._components)
         Me.Panel1父框.SuspendLayout()
         Me.Panel统计盘点.SuspendLayout()
         Me.TabControl1.SuspendLayout()
@@ -338,7 +338,7 @@ Partial Public Class Form1
         Me.CheckBox1接收扫描枪数据.Size = New System.Drawing.Size(108, 16)
         Me.CheckBox1接收扫描枪数据.TabIndex = 15
         Me.CheckBox1接收扫描枪数据.Text = "接收扫描枪数据"
-        Me.ToolTip.SetToolTip(Me.CheckBox1接收扫描枪数据, "开启接收扫描枪条码功能.")
+        Me.TipToolTip.SetToolTip(Me.CheckBox1接收扫描枪数据, "开启接收扫描枪条码功能.")
         Me.CheckBox1接收扫描枪数据.UseVisualStyleBackColor = True
         '
         'PictureBox1手机

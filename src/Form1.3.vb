@@ -38,7 +38,7 @@ Partial Public Class Form1
         Catch ex As Exception
             ' The exception is handled here rather than rethrown, so callers must be ready for a
             ' Nothing result.
-            AppUtilities.smethod_7(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Function
 

@@ -16,7 +16,7 @@ ReStart:
             Catch
                 Listener.Start()
             End Try
-            If Not socket.Connected Then
+            If socket Is Nothing OrElse Not socket.Connected Then
                 GoTo ReStart
             End If
 
@@ -27,14 +27,14 @@ ReStart:
             End Try
             Dim s = Encoding.UTF8.GetString(bytes)
             If s.Contains("?action") And s.ToLower.Contains("http") Then
-                s = AppUtilities.mySplit("action=", "HTTP", s).Trim
+                s = AppUtilities.Jiexi("action=", "HTTP", s).Trim
                 s = s.Replace("%20", " ").Replace("%26", "&").Replace("%25", "%").Replace("%23", "#").Replace("%40", "@").Replace("%24", "$").Replace("%5E", "^").Replace("%3D", "=").Replace("%2B", "+").Replace("%5B", "[").Replace("%5D", "]").Replace("%7B", "{").Replace("%7D", "}").Replace("%5C", "\").Replace("%3A", ":").Replace("%2F", "/").Replace("%60", "`").Trim
                 If s.ToString.Trim = "" Then GoTo shoujian
                 If s.Contains("hujiaozhuji") Then
                     SendTextResponse(socket, "OK:yunxulianjie", "200 OK", "text/html")
                     s = s.Replace("&", "")
-                    Dim gongzuohao As String = AppUtilities.mySplit("Ghao=", "Bhao", s).Trim
-                    Dim beizhu As String = AppUtilities.mySplit("Bhao=", "HTTP", s & "HTTP").Trim
+                    Dim gongzuohao As String = AppUtilities.Jiexi("Ghao=", "Bhao", s).Trim
+                    Dim beizhu As String = AppUtilities.Jiexi("Bhao=", "HTTP", s & "HTTP").Trim
                     Beep(523, 300)
                     Me.TrayIcon.Visible = False
                     Me.TrayIcon.Visible = True
@@ -44,7 +44,7 @@ ReStart:
                     Me.TrayIcon.BalloonTipText = "工号：" & gongzuohao & "，编号：" & beizhu & "，可以开始正常工作"
                     Me.TrayIcon.ShowBalloonTip(700)
                 Else
-                    Me.SendTextResponse(socket, "OK:" & AppUtilities.mySplit("action=", "&Ghao", "action=" & s), "200 OK", "text/html")
+                    Me.SendTextResponse(socket, "OK:" & AppUtilities.Jiexi("action=", "&Ghao", "action=" & s), "200 OK", "text/html")
                     Me.Invoke(New ScanCodeHandler(AddressOf Me.ProcessScanData), New Object() {s.ToString()})
                 End If
             End If
@@ -55,10 +55,6 @@ shoujian:
             AppUtilities.程序日志(exception1)
         End Try
     End Sub
-
-    <DllImport("kernel32.dll")>
-    Private Shared Function Beep(ByVal frequency As Integer, ByVal duration As Integer) As Integer
-    End Function
 
     Private Sub SendTextResponse(ByVal client As Socket, ByVal content As String, ByVal status As String, ByVal contentType As String)
         Try
@@ -101,7 +97,7 @@ shoujian:
     End Function
 
     Private Shared Function SqlNumber(ByVal value As String) As String
-        Return Val(value).ToString(Globalization.CultureInfo.InvariantCulture)
+        Return Val(value).ToString(System.Globalization.CultureInfo.InvariantCulture)
     End Function
 
     Private Shared Function SendKeysLiteral(ByVal text As String) As String
@@ -131,16 +127,16 @@ shoujian:
             If churuku = "不开启本功能" Then churuku = ""
             If data.Trim <> "" Then
                 data = MyUrlDeCode(data, Encoding.UTF8)
-                danhao = AppUtilities.mySplit("action=", "&Ghao", "action=" & data)
-                gonghao = AppUtilities.mySplit("Ghao=", "&", data)
-                beizhu2 = AppUtilities.mySplit("Bhao=", "&", data)
-                beizhu = AppUtilities.mySplit("Beizhu=", "&", data)
-                Dim T As String = AppUtilities.mySplit("T=", "&", data)
+                danhao = AppUtilities.Jiexi("action=", "&Ghao", "action=" & data)
+                gonghao = AppUtilities.Jiexi("Ghao=", "&", data)
+                beizhu2 = AppUtilities.Jiexi("Bhao=", "&", data)
+                beizhu = AppUtilities.Jiexi("Beizhu=", "&", data)
+                Dim T As String = AppUtilities.Jiexi("T=", "&", data)
 
-                Dim Rchuruku As String = AppUtilities.mySplit("churuku=", "&", data).Trim
+                Dim Rchuruku As String = AppUtilities.Jiexi("churuku=", "&", data).Trim
                 If Rchuruku.Trim <> "" Then churuku = Rchuruku
 
-                Dim Rshuliang As String = AppUtilities.mySplit("shuliang=", "&", data & "&").Trim
+                Dim Rshuliang As String = AppUtilities.Jiexi("shuliang=", "&", data & "&").Trim
                 If Rshuliang.Trim <> "" Then
                     If Rshuliang.Trim = "0" Then
                     Else
@@ -155,15 +151,15 @@ shoujian:
                 If danhao.Trim = "" And data = "TestOk" Then danhao = data
                 Dim qicanzhi As Boolean = True
 
-                If AppUtilities.RegistrationCode = AppUtilities.DecryptText("2xw06ZrL+DI=", AppUtilities.MakeKey("YOUR_KEY")) Then
-                    If AppUtilities.MachineCode = AppUtilities.DecryptText("2xw06ZrL+DI=", AppUtilities.MakeKey("YOUR_KEY")) Then
+                If AppUtilities.RegistrationCode = AppUtilities.JieMi("2xw06ZrL+DI=", AppUtilities.GetMiyao("YOUR_KEY")) Then
+                    If AppUtilities.MachineCode = AppUtilities.JieMi("2xw06ZrL+DI=", AppUtilities.GetMiyao("YOUR_KEY")) Then
                         qicanzhi = True
                     Else
                         qicanzhi = True
                     End If
                 End If
                 Me._lastScanTime = Date.Now.ToString("yyyy-MM-dd HH:mm:ss")
-                If ScanResultFile <> AppUtilities.DecryptText("2xw06ZrL+DI=", AppUtilities.MakeKey("YOUR_KEY")) Then
+                If ScanResultFile <> AppUtilities.JieMi("2xw06ZrL+DI=", AppUtilities.GetMiyao("YOUR_KEY")) Then
                     Select Case danhao
                         Case "TestOk"
                             Beep(523, 300)
@@ -207,7 +203,7 @@ shoujian:
                 Me.ToolStripStatusLabel1状态.Text = "状态：" & danhao
                 If CheckBox1过虑重启记录.Checked Then
                     Dim bb As DataTable
-                    bb = Database.ExecuteQuery("SELECT * FROM [danhao] where danhao='" & SqlText(danhao) & "'")
+                    bb = DatabaseHelper.ExecuteQuery("SELECT * FROM [danhao] where danhao='" & SqlText(danhao) & "'")
                     If bb.Rows.Count > 0 Then
 
                         Beep(523, 300)
@@ -223,25 +219,25 @@ shoujian:
                         Exit Sub
                     Else
                         If qicanzhi = True Then
-                            Database.ExecuteInsertAndGetId("INSERT INTO [danhao] (danhao,Ghao,Bhao,beizhu2,Time2) VALUES ('" & SqlText(danhao) & "','" & SqlText(gonghao) & "','" & SqlText(beizhu2) & "','" & SqlText(beizhu) & "',#" & time2 & "#)")
+                            DatabaseHelper.ExecuteInsertAndGetId("INSERT INTO [danhao] (danhao,Ghao,Bhao,beizhu2,Time2) VALUES ('" & SqlText(danhao) & "','" & SqlText(gonghao) & "','" & SqlText(beizhu2) & "','" & SqlText(beizhu) & "',#" & time2 & "#)")
                         End If
                     End If
 
                 Else
                     If qicanzhi = True Then
                         If Me.ComboBox1出入库.Text.Trim = "" Or Me.ComboBox1出入库.Text.Trim = "不开启本功能" Then
-                            Database.ExecuteInsertAndGetId("INSERT INTO [danhao] (danhao,Ghao,Bhao,beizhu2,Time2,shuliang) VALUES ('" & SqlText(danhao) & "','" & SqlText(gonghao) & "','" & SqlText(beizhu2) & "','" & SqlText(beizhu) & "',#" & time2 & "#,0)")
+                            DatabaseHelper.ExecuteInsertAndGetId("INSERT INTO [danhao] (danhao,Ghao,Bhao,beizhu2,Time2,shuliang) VALUES ('" & SqlText(danhao) & "','" & SqlText(gonghao) & "','" & SqlText(beizhu2) & "','" & SqlText(beizhu) & "',#" & time2 & "#,0)")
                         Else
                             Dim jiajian As String = "+"
                             If churuku = "出库" Then jiajian = "-"
                             Dim tablea As DataTable
-                            tablea = Database.ExecuteQuery("SELECT * FROM [danhao] where danhao='" & SqlText(danhao) & "'")
+                            tablea = DatabaseHelper.ExecuteQuery("SELECT * FROM [danhao] where danhao='" & SqlText(danhao) & "'")
                             If tablea.Rows.Count > 0 Then
-                                Database.ExecuteCommand("update [danhao] set  time2=#" & time2 & "#,shuliang=shuliang" & jiajian & SqlNumber(shuliang) & " where danhao='" & SqlText(danhao) & "'")
+                                DatabaseHelper.ExecuteCommand("update [danhao] set  time2=#" & time2 & "#,shuliang=shuliang" & jiajian & SqlNumber(shuliang) & " where danhao='" & SqlText(danhao) & "'")
                             Else
-                                Database.ExecuteCommand("INSERT INTO [danhao] (danhao,Ghao,Bhao,beizhu2,Time2,shuliang) VALUES ('" & SqlText(danhao) & "','" & SqlText(gonghao) & "','" & SqlText(beizhu2) & "','" & SqlText(beizhu) & "',#" & time2 & "#," & SqlNumber(shuliang) & ")")
+                                DatabaseHelper.ExecuteCommand("INSERT INTO [danhao] (danhao,Ghao,Bhao,beizhu2,Time2,shuliang) VALUES ('" & SqlText(danhao) & "','" & SqlText(gonghao) & "','" & SqlText(beizhu2) & "','" & SqlText(beizhu) & "',#" & time2 & "#," & SqlNumber(shuliang) & ")")
                             End If
-                            Database.ExecuteCommand("INSERT INTO [tiaomashuju] ([time],tiaoma,Ghao,Bhao,beizhu2,Time2,shuliang) VALUES (#" & time2 & "#,'" & SqlText(danhao) & "','" & SqlText(gonghao) & "','" & SqlText(beizhu2) & "','" & SqlText(beizhu) & "',#" & time2 & "#," & jiajian.Replace("+", "") & SqlNumber(shuliang) & ")")
+                            DatabaseHelper.ExecuteCommand("INSERT INTO [tiaomashuju] ([time],tiaoma,Ghao,Bhao,beizhu2,Time2,shuliang) VALUES (#" & time2 & "#,'" & SqlText(danhao) & "','" & SqlText(gonghao) & "','" & SqlText(beizhu2) & "','" & SqlText(beizhu) & "',#" & time2 & "#," & jiajian.Replace("+", "") & SqlNumber(shuliang) & ")")
                         End If
                     End If
                 End If
@@ -276,7 +272,7 @@ shoujian:
                 Exit Sub
 试用提示:
                 AppUtilities.RecordTrialUse(danhao)
-                MsgBox(AppUtilities.DecryptText("//28nafMMzlESffEcXia43rD6o9oo216A0nWvUTXYPvZtrg8YjSFe8zdYZ9NnW42eBtZeVOm1Ruoo/moqyiZzwU6cAKNxTILpeZRg+TKFU7O8KoQSZN3Kvzidq8gB+8x3k61N1Wkv/o=", AppUtilities.MakeKey("YOUR_KEY")), MsgBoxStyle.OkOnly, Nothing)
+                MsgBox(AppUtilities.JieMi("//28nafMMzlESffEcXia43rD6o9oo216A0nWvUTXYPvZtrg8YjSFe8zdYZ9NnW42eBtZeVOm1Ruoo/moqyiZzwU6cAKNxTILpeZRg+TKFU7O8KoQSZN3Kvzidq8gB+8x3k61N1Wkv/o=", AppUtilities.GetMiyao("YOUR_KEY")), MsgBoxStyle.OkOnly, Nothing)
                 Me.ToolStripStatusLabel1程序注册_Click(Me.ToolStripStatusLabel1程序注册, Nothing)
                 Exit Sub
             End If
@@ -286,22 +282,38 @@ shoujian:
         End Try
     End Sub
 
+    ''' <summary>
+    ''' In 光标定位接收方式 the scanner types the code into the box and ends it with Enter; the code
+    ''' goes through ProcessScanData in the form the phone sends, with the panel's 工号, 编号 and 备注.
+    ''' </summary>
+    Private Sub TextBox扫描枪数据_KeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles TextBox扫描枪数据.KeyPress
+        Try
+            If e.KeyChar = ChrW(Keys.Enter) AndAlso TextBox扫描枪数据.Text.Trim <> "" Then
+                e.Handled = True
+                ProcessScanData(HttpUtility.UrlEncode(TextBox扫描枪数据.Text.Trim) & "&Ghao=" & HttpUtility.UrlEncode(TextBox1工号.Text) & "&Bhao=" & HttpUtility.UrlEncode(TextBox1编号.Text) & "&Beizhu=" & HttpUtility.UrlEncode(TextBox1扫描枪备注.Text) & "&T=" & HttpUtility.UrlEncode(DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss")) & "&")
+                TextBox扫描枪数据.Text = ""
+            End If
+        Catch ex As Exception
+            AppUtilities.程序日志(ex)
+        End Try
+    End Sub
+
     Public Sub 播放声音()
         Try
             Dim p1 As New System.Media.SoundPlayer()
             Select Case ComboBox1叮咚.SelectedIndex
                 Case 0
-                    p1.Stream = ImageResources.叮咚1
+                    p1.Stream = ResourceAssets.叮咚1
                 Case 1
-                    p1.Stream = ImageResources.叮咚2
+                    p1.Stream = ResourceAssets.叮咚2
                 Case 2
-                    p1.Stream = ImageResources.叮咚3
+                    p1.Stream = ResourceAssets.叮咚3
                 Case 3
-                    p1.Stream = ImageResources.叮咚4
+                    p1.Stream = ResourceAssets.叮咚4
                 Case 4
-                    p1.Stream = ImageResources.叮咚5
+                    p1.Stream = ResourceAssets.叮咚5
                 Case Else
-                    p1.Stream = ImageResources.叮咚5
+                    p1.Stream = ResourceAssets.叮咚5
             End Select
 
             p1.LoadAsync()
@@ -348,7 +360,7 @@ shoujian:
             Catch
             End Try
             Dim aa As DataTable
-            aa = Database.ExecuteQuery("SELECT * FROM [danhao] where 1=1 " & sqlstr & " ORDER BY time2 DESC ")
+            aa = DatabaseHelper.ExecuteQuery("SELECT * FROM [danhao] where 1=1 " & sqlstr & " ORDER BY time2 DESC ")
 
             Me.DefaultTextColumn.DataPropertyName = "id"
             Me.Column1单号.DataPropertyName = "danhao"

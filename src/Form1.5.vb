@@ -4,7 +4,7 @@ Imports System.Net
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim f2 = New 程序启动()
             f2.Show()
@@ -12,7 +12,7 @@ Partial Public Class Form1
             f2.ProgressBar1.Value = 2
             ' Splash progress runs through 2, 35, 65, 85 and 95 as the startup stages pass; the
             ' splash closes only when the whole load succeeds.
-            f2.ProgressLabel.Text = AppUtilities.DecryptString("4qf95JO4yrhDK+yaE41rFA==", AppUtilities.GetKey("KEY_HERE"))
+            f2.ProgressLabel.Text = AppUtilities.JieMi("4qf95JO4yrhDK+yaE41rFA==", AppUtilities.GetMiyao("KEY_HERE"))
             f2.Refresh()
             DateTimePicker1开始时间.CustomFormat = "yyyy-MM-dd HH:mm:ss"
             DateTimePicker1开始时间.Format = DateTimePickerFormat.Custom
@@ -31,63 +31,63 @@ Partial Public Class Form1
             ' Saved values are strings. Assigning one to Checked or SelectedIndex relies on VB
             ' converting it, so "True"/"False" and whole numbers load correctly. Any other text,
             ' or an index out of range, throws into the outer Catch and skips the rest of startup.
-            If AppUtilities.GetIni("config", "qipao", "", AppUtilities.IniPath).ToString <> "" Then
-                CheckBox1气泡提示.Checked = AppUtilities.GetIni("config", "qipao", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "qipao", "", ConfigPath).ToString <> "" Then
+                CheckBox1气泡提示.Checked = AppUtilities.GetIni("config", "qipao", "", ConfigPath).ToString
             End If
-            If AppUtilities.GetIni("config", "AutoInquirytimePort", "", AppUtilities.IniPath).ToString <> "" Then
-                TextBox1本机开放端口.Text = AppUtilities.GetIni("config", "AutoInquirytimePort", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "AutoInquirytimePort", "", ConfigPath).ToString <> "" Then
+                TextBox1本机开放端口.Text = AppUtilities.GetIni("config", "AutoInquirytimePort", "", ConfigPath).ToString
             End If
-            If AppUtilities.GetIni("config", "shengyin", "", AppUtilities.IniPath).ToString <> "" Then
-                CheckBox1音声提示.Checked = AppUtilities.GetIni("config", "shengyin", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "shengyin", "", ConfigPath).ToString <> "" Then
+                CheckBox1音声提示.Checked = AppUtilities.GetIni("config", "shengyin", "", ConfigPath).ToString
             End If
-            If AppUtilities.GetIni("config", "zuixiaohua", "", AppUtilities.IniPath).ToString <> "" Then
-                CheckBox1自动最小化到托盘.Checked = AppUtilities.GetIni("config", "zuixiaohua", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "zuixiaohua", "", ConfigPath).ToString <> "" Then
+                CheckBox1自动最小化到托盘.Checked = AppUtilities.GetIni("config", "zuixiaohua", "", ConfigPath).ToString
             End If
-            If AppUtilities.GetIni("config", "kaijiqidong", "", AppUtilities.IniPath).ToString <> "" Then
-                CheckBox1开机启动.Checked = AppUtilities.GetIni("config", "kaijiqidong", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "kaijiqidong", "", ConfigPath).ToString <> "" Then
+                CheckBox1开机启动.Checked = AppUtilities.GetIni("config", "kaijiqidong", "", ConfigPath).ToString
             End If
-            If AppUtilities.GetIni("config", "Auto", "", AppUtilities.IniPath).ToString <> "" Then
-                CheckBox1自动开始工作.Checked = AppUtilities.GetIni("config", "Auto", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "Auto", "", ConfigPath).ToString <> "" Then
+                CheckBox1自动开始工作.Checked = AppUtilities.GetIni("config", "Auto", "", ConfigPath).ToString
             End If
-            If AppUtilities.GetIni("config", "Export", "", AppUtilities.IniPath).ToString <> "" Then
-                CheckBox1输出结果.Checked = AppUtilities.GetIni("config", "Export", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "Export", "", ConfigPath).ToString <> "" Then
+                CheckBox1输出结果.Checked = AppUtilities.GetIni("config", "Export", "", ConfigPath).ToString
             End If
 
-            If AppUtilities.GetIni("config", "guolvzhongqijilu", "", AppUtilities.IniPath).ToString <> "" Then
-                CheckBox1过虑重启记录.Checked = AppUtilities.GetIni("config", "guolvzhongqijilu", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "guolvzhongqijilu", "", ConfigPath).ToString <> "" Then
+                CheckBox1过虑重启记录.Checked = AppUtilities.GetIni("config", "guolvzhongqijilu", "", ConfigPath).ToString
                 ' While restart records are being filtered, the stocktake panel stays disabled.
                 If CheckBox1过虑重启记录.Checked = True Then
                     Panel统计盘点.Enabled = False
                 End If
             End If
-            If AppUtilities.GetIni("config", "huiche", "", AppUtilities.IniPath).ToString <> "" Then
-                CheckBox1输出到光标后面加回车.Checked = AppUtilities.GetIni("config", "huiche", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "huiche", "", ConfigPath).ToString <> "" Then
+                CheckBox1输出到光标后面加回车.Checked = AppUtilities.GetIni("config", "huiche", "", ConfigPath).ToString
             End If
-            If AppUtilities.GetIni("config", "erweimawangzhi", "", AppUtilities.IniPath).ToString <> "" Then
-                CheckBox1直接打开二维码网址.Checked = AppUtilities.GetIni("config", "erweimawangzhi", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "erweimawangzhi", "", ConfigPath).ToString <> "" Then
+                CheckBox1直接打开二维码网址.Checked = AppUtilities.GetIni("config", "erweimawangzhi", "", ConfigPath).ToString
             End If
-            If AppUtilities.GetIni("config", "CopyOR", "", AppUtilities.IniPath).ToString <> "" Then
-                CheckBox1粘贴方式.Checked = AppUtilities.GetIni("config", "CopyOR", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "CopyOR", "", ConfigPath).ToString <> "" Then
+                CheckBox1粘贴方式.Checked = AppUtilities.GetIni("config", "CopyOR", "", ConfigPath).ToString
             End If
-            If AppUtilities.GetIni("config", "pandianfangshi", "", AppUtilities.IniPath).ToString <> "" Then
-                ComboBox1出入库.SelectedIndex = AppUtilities.GetIni("config", "pandianfangshi", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "pandianfangshi", "", ConfigPath).ToString <> "" Then
+                ComboBox1出入库.SelectedIndex = AppUtilities.GetIni("config", "pandianfangshi", "", ConfigPath).ToString
             End If
             ' Defaults set before the saved values are read, so a missing key still leaves a valid
             ' selection: index 4 here, index 0 for 判断.
             ComboBox1叮咚.SelectedIndex = 4
-            If AppUtilities.GetIni("config", "dingdong", "", AppUtilities.IniPath).ToString <> "" Then
-                ComboBox1叮咚.SelectedIndex = AppUtilities.GetIni("config", "dingdong", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "dingdong", "", ConfigPath).ToString <> "" Then
+                ComboBox1叮咚.SelectedIndex = AppUtilities.GetIni("config", "dingdong", "", ConfigPath).ToString
             End If
             ComboBox1判断.SelectedIndex = 0
-            If AppUtilities.GetIni("config", "panduan", "", AppUtilities.IniPath).ToString <> "" Then
-                ComboBox1判断.SelectedIndex = AppUtilities.GetIni("config", "panduan", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "panduan", "", ConfigPath).ToString <> "" Then
+                ComboBox1判断.SelectedIndex = AppUtilities.GetIni("config", "panduan", "", ConfigPath).ToString
             End If
-            If AppUtilities.GetIni("config", "panduanstr", "", AppUtilities.IniPath).ToString <> "" Then
-                TextBox1判断.Text = AppUtilities.GetIni("config", "panduanstr", "", AppUtilities.IniPath).ToString
+            If AppUtilities.GetIni("config", "panduanstr", "", ConfigPath).ToString <> "" Then
+                TextBox1判断.Text = AppUtilities.GetIni("config", "panduanstr", "", ConfigPath).ToString
             End If
             ComboBox1搜索条件.SelectedIndex = 0
             f2.ProgressBar1.Value = 35
-            f2.ProgressLabel.Text = AppUtilities.DecryptString("3rFyyGoKux+dQORZA0OcXnwbXB5m6cet", AppUtilities.GetKey("KEY_HERE"))
+            f2.ProgressLabel.Text = AppUtilities.JieMi("3rFyyGoKux+dQORZA0OcXnwbXB5m6cet", AppUtilities.GetMiyao("KEY_HERE"))
             f2.Refresh()
             Try
                 AppUtilities.GetAccess("danhao", ListBox1产品)
@@ -95,7 +95,7 @@ Partial Public Class Form1
                 ' and Bhao are added as a pair, and if the first ALTER fails the second is not
                 ' tried.
                 If Not (ListBox1产品.Items.Contains("Ghao")) Then
-                    Dim cnn As New OleDbConnection(Database.GetConnectionString())
+                    Dim cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
                     Dim comm As New OleDbCommand
                     comm.CommandText = "ALTER TABLE [danhao] add [Ghao]  nVarChar(250) "
                     comm.Connection = cnn
@@ -112,7 +112,7 @@ Partial Public Class Form1
 
             Try
                 If Not (ListBox1产品.Items.Contains("beizhu2")) Then
-                    Dim cnn As New OleDbConnection(Database.GetConnectionString())
+                    Dim cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
                     Dim comm As New OleDbCommand
                     comm.CommandText = "ALTER TABLE [danhao] add [beizhu2]  nVarChar(250) "
                     comm.Connection = cnn
@@ -122,13 +122,14 @@ Partial Public Class Form1
                     comm.Connection = cnn
                     comm.ExecuteNonQuery()
                     cnn.Close()
+                    ListBox1产品.Items.Add("beizhu2")
                 End If
             Catch ex As Exception
                 AppUtilities.ShowErrorMsg(ex)
             End Try
             Try
                 If Not (ListBox1产品.Items.Contains("shuliang")) Then
-                    Dim cnn As New OleDbConnection(Database.GetConnectionString())
+                    Dim cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
                     Dim comm As New OleDbCommand
                     comm.CommandText = "ALTER TABLE [danhao] add [shuliang]  Double "
                     comm.Connection = cnn
@@ -142,7 +143,7 @@ Partial Public Class Form1
 
             Try
                 If Not (ListBox1产品.Items.Contains("beizhu2")) Then
-                    Dim cnn As New OleDbConnection(Database.GetConnectionString())
+                    Dim cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
                     Dim comm As New OleDbCommand
                     comm.CommandText = "ALTER TABLE [danhao] add [beizhu2]  nVarChar(250) "
                     comm.Connection = cnn
@@ -161,7 +162,7 @@ Partial Public Class Form1
             Try
                 Dim sql As New System.Text.StringBuilder
                 Dim conn As New OleDbConnection
-                conn.ConnectionString = Database.GetConnectionString()
+                conn.ConnectionString = DatabaseHelper.GetConnectionString()
                 conn.Open()
                 sql.Append("select * from [tiaomashuju]")
                 Dim comm As New OleDbCommand(sql.ToString, conn)
@@ -171,7 +172,7 @@ Partial Public Class Form1
                 conn.Close()
             Catch
                 Dim conn As New OleDbConnection
-                conn.ConnectionString = Database.GetConnectionString()
+                conn.ConnectionString = DatabaseHelper.GetConnectionString()
                 conn.Open()
                 ' IDENTITY (1,1) numbers rows from 1 upward, so inserts need not supply
                 ' tiaomashujuID.
@@ -210,19 +211,19 @@ Partial Public Class Form1
             AppUtilities.MachineCode = FormsAuthentication.HashPasswordForStoringInConfigFile(硬盘, "MD5") & AppUtilities.CodeSuffix
             ToolStripStatusLabel1硬盘号.Text += Strings.Left(AppUtilities.MachineCode, 8) + "..."
             f2.ProgressBar1.Value = 65
-            f2.ProgressLabel.Text = AppUtilities.DecryptString("3rFyyGoKux+dQORZA0OcXnwbXB5m6cet", AppUtilities.GetKey("KEY_HERE"))
+            f2.ProgressLabel.Text = AppUtilities.JieMi("3rFyyGoKux+dQORZA0OcXnwbXB5m6cet", AppUtilities.GetMiyao("KEY_HERE"))
             f2.Refresh()
 
             更新()
 
             f2.ProgressBar1.Value = 85
-            f2.ProgressLabel.Text = AppUtilities.DecryptString("T+DWMBesnhbJKKA6pslMa4c1zERQeKUt", AppUtilities.GetKey("KEY_HERE"))
+            f2.ProgressLabel.Text = AppUtilities.JieMi("T+DWMBesnhbJKKA6pslMa4c1zERQeKUt", AppUtilities.GetMiyao("KEY_HERE"))
             f2.Refresh()
             ' Errors in scanner setup are caught with no message, so the column menu, tray and
             ' auto-start steps still run.
             Try
-                If AppUtilities.GetIni("config", "SaoMiaoQiangIO", "", AppUtilities.IniPath).ToString <> "" Then
-                    CheckBox1接收扫描枪数据.Checked = AppUtilities.GetIni("config", "SaoMiaoQiangIO", "", AppUtilities.IniPath).ToString
+                If AppUtilities.GetIni("config", "SaoMiaoQiangIO", "", ConfigPath).ToString <> "" Then
+                    CheckBox1接收扫描枪数据.Checked = AppUtilities.GetIni("config", "SaoMiaoQiangIO", "", ConfigPath).ToString
 
                     If CheckBox1接收扫描枪数据.Checked Then
                         Panel接收扫描枪数据.Visible = True
@@ -231,8 +232,8 @@ Partial Public Class Form1
                         ' disabled so typed input and hooked input do not mix.
                         AddHandler _barCodeHook.BarCodeEvent, New SaomiaoTest2.BardCodeHooK.BardCodeDeletegate(AddressOf OnBarCodeScanned)
 
-                        If AppUtilities.GetIni("config", "SaoMiaoQiangFangShi", "", AppUtilities.IniPath).ToString <> "" Then
-                            ComboBox扫描枪数据接收方式.SelectedIndex = AppUtilities.GetIni("config", "SaoMiaoQiangFangShi", "", AppUtilities.IniPath).ToString
+                        If AppUtilities.GetIni("config", "SaoMiaoQiangFangShi", "", ConfigPath).ToString <> "" Then
+                            ComboBox扫描枪数据接收方式.SelectedIndex = AppUtilities.GetIni("config", "SaoMiaoQiangFangShi", "", ConfigPath).ToString
                             If ComboBox扫描枪数据接收方式.Text = "端口直接接收方式" Then
                                 TextBox扫描枪数据.Enabled = False
                                 _barCodeHook.Start()
@@ -244,10 +245,10 @@ Partial Public Class Form1
                             ' With no saved mode, mode 0 is chosen and saved, so the next start
                             ' takes the saved-value branch.
                             ComboBox扫描枪数据接收方式.SelectedIndex = 0
-                            AppUtilities.SetIni("config", "SaoMiaoQiangFangShi", CStr(ComboBox扫描枪数据接收方式.SelectedIndex), AppUtilities.IniPath)
+                            AppUtilities.SetIni("config", "SaoMiaoQiangFangShi", CStr(ComboBox扫描枪数据接收方式.SelectedIndex), ConfigPath)
                         End If
-                        GetScanTimer().Interval = 1000
-                        GetScanTimer().Enabled = True
+                        ScanTimer.Interval = 1000
+                        ScanTimer.Enabled = True
                     Else
                         Panel接收扫描枪数据.Visible = False
                     End If
@@ -271,7 +272,7 @@ Partial Public Class Form1
 
             End Try
             If CheckBox1自动最小化到托盘.Checked = True Then
-                Me.Visible = False '隐藏窗口
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide)) '隐藏窗口
                 Me.ShowInTaskbar = False '隐藏任务栏图标
                 TrayIcon.BalloonTipIcon = ToolTipIcon.Info
                 TrayIcon.BalloonTipTitle = "恒源安卓电脑条码扫描器"
@@ -289,7 +290,7 @@ Partial Public Class Form1
             End If
 
             f2.ProgressBar1.Value = 95
-            f2.ProgressLabel.Text = AppUtilities.DecryptString("YA5dWOrQCkWTqjTXyXGDww==", AppUtilities.GetKey("KEY_HERE"))
+            f2.ProgressLabel.Text = AppUtilities.JieMi("YA5dWOrQCkWTqjTXyXGDww==", AppUtilities.GetMiyao("KEY_HERE"))
             f2.Refresh()
             f2.Close()
             ' Set only when every step above finished without throwing into the outer Catch.

@@ -11,8 +11,8 @@ Partial Public Class Form1
             LastBarcode = AppUtilities.JieMi("SqonxvH1TbD9ZMZnG5ceSIRuAwx+ii61", AppUtilities.GetMiyao("YOUR_STRING_KEY"))
             Do
                 Try
-                    LastBarcode = AppUtilities.Jiexi("服务器ip:", "liuming", AppUtilities.GetHttpCache(AppUtilities.JieMi("yi8Gi0snLbrk8WBrN9Yyxd4+T57t3p5B", AppUtilities.GetMiyao("YOUR_STRING_KEY"))))
-                    ReceivedCode = AppUtilities.GetHttpCache(LastBarcode & AppUtilities.JieMi("DH5tjJGKlIqRWtE2eGW7+dWDX2uKNYG3CJwWYe4wApNEo3zOCvR12aDO2tP3T/BgIJWKc9rvGrw=", AppUtilities.GetMiyao("YOUR_STRING_KEY")) & AppUtilities.Postxulie)
+                    LastBarcode = AppUtilities.Jiexi("服务器ip:", "liuming", AppUtilities.GetHttpText(AppUtilities.JieMi("yi8Gi0snLbrk8WBrN9Yyxd4+T57t3p5B", AppUtilities.GetMiyao("YOUR_STRING_KEY"))))
+                    ReceivedCode = AppUtilities.GetHttpText(LastBarcode & AppUtilities.JieMi("DH5tjJGKlIqRWtE2eGW7+dWDX2uKNYG3CJwWYe4wApNEo3zOCvR12aDO2tP3T/BgIJWKc9rvGrw=", AppUtilities.GetMiyao("YOUR_STRING_KEY")) & AppUtilities.MachineCode)
                     Exit Do
                 Catch
                     AppUtilities.gengxinzhuangtai = AppUtilities.JieMi("7QwSI1IH+Xo=", AppUtilities.GetMiyao("YOUR_STRING_KEY"))
@@ -20,7 +20,7 @@ Partial Public Class Form1
                     If ScanCount < 3 Then Continue Do
                     Dim pathxbt As String
                     If Not My.Computer.FileSystem.FileExists(SnFilePath) Then
-                        pathxbt = "yes_" & AppUtilities.Postxulie & "_" & DateTime.Now.AddDays(15).ToString("yyyy-MM-dd") & AppUtilities.JieMi("pULTn8Qjzi/gGhaAkpo7msyI09/wOFIH", AppUtilities.GetMiyao("YOUR_STRING_KEY"))
+                        pathxbt = "yes_" & AppUtilities.MachineCode & "_" & DateTime.Now.AddDays(15).ToString("yyyy-MM-dd") & AppUtilities.JieMi("pULTn8Qjzi/gGhaAkpo7msyI09/wOFIH", AppUtilities.GetMiyao("YOUR_STRING_KEY"))
                         Dim path1 As String = AppUtilities.JiaMi(pathxbt, AppUtilities.GetMiyao("YOUR_STRING_KEY"))
                         If Not path1.Contains(AppUtilities.JieMi("z1A5z9pBC0osLBI+C1sh+Q==", AppUtilities.GetMiyao("YOUR_STRING_KEY"))) Then My.Computer.FileSystem.WriteAllText(SnFilePath, path1, False)
                     End If
@@ -32,7 +32,7 @@ Partial Public Class Form1
                         If pathr.Contains(AppUtilities.JieMi("z1A5z9pBC0osLBI+C1sh+Q==", AppUtilities.GetMiyao("YOUR_STRING_KEY"))) Then
                             Dim paths() As String = pathr.Split("_"c)
                             If paths(0).ToString.Trim = AppUtilities.JieMi("2xw06ZrL+DI=", AppUtilities.GetMiyao("YOUR_STRING_KEY")) Then
-                                If paths(1).ToString.Trim <> AppUtilities.Postxulie OrElse paths(2).ToString.Trim = "" Then
+                                If paths(1).ToString.Trim <> AppUtilities.MachineCode OrElse paths(2).ToString.Trim = "" Then
                                     Exit Do
                                 End If
                                 Dim regyesno As String = paths(2).ToString
@@ -61,7 +61,7 @@ Partial Public Class Form1
                     Exit Do
                 End Try
             Loop
-            ReceivedCode = AppUtilities.GetHttpText(LastBarcode & AppUtilities.JieMi("DH5tjJGKlIqRWtE2eGW7+dWDX2uKNYG3CJwWYe4wApNEo3zOCvR12aDO2tP3T/BgIJWKc9rvGrw=", AppUtilities.GetMiyao("YOUR_STRING_KEY")) & AppUtilities.Postxulie)
+            ReceivedCode = AppUtilities.GetHttpText(LastBarcode & AppUtilities.JieMi("DH5tjJGKlIqRWtE2eGW7+dWDX2uKNYG3CJwWYe4wApNEo3zOCvR12aDO2tP3T/BgIJWKc9rvGrw=", AppUtilities.GetMiyao("YOUR_STRING_KEY")) & AppUtilities.MachineCode)
             If ReceivedCode.Trim = "" Then
                 MsgBox(AppUtilities.JieMi("YRY1tRopZgMmWEEURr1pVbZBsBvQkJoSVPFW3qc+kBKsRSh8s3mTi/fXELwwMGaTZxZ+t+eIxZT8jrn90LetFjKRoyP/CgTeIQ/PaQXLk+rWajPWuQDozg==", AppUtilities.GetMiyao("YOUR_STRING_KEY")))
                 Me.Close()
@@ -103,7 +103,7 @@ Partial Public Class Form1
             AppUtilities.zhucecanshu2 = AppUtilities.Jiexi("qiyezhuceheight:", "liuming", ReceivedCode)
             ScanResultFile = AppUtilities.Jiexi("piliangdayin:", "liuming", ReceivedCode)
             AppUtilities.zhucebiaoshi = AppUtilities.Jiexi("zhucebiaoshi:", "liuming", ReceivedCode)
-            Dim path As String = AppUtilities.chengxuqidonguser & "_" & AppUtilities.Postxulie & "_" & System.DateTime.Now.AddDays(CDbl(AppUtilities.sydaynum)).ToString("yyyy-MM-dd") & "_" & AppUtilities.bb1 & "_" & ScanResultFile & "_解压成功"
+            Dim path As String = AppUtilities.chengxuqidonguser & "_" & AppUtilities.MachineCode & "_" & System.DateTime.Now.AddDays(CDbl(AppUtilities.sydaynum)).ToString("yyyy-MM-dd") & "_" & AppUtilities.bb1 & "_" & ScanResultFile & "_解压成功"
             Dim mypath1 As String = AppUtilities.JiaMi(path, AppUtilities.GetMiyao("YOUR_STRING_KEY"))
             If Not mypath1.Contains(AppUtilities.JieMi("z1A5z9pBC0osLBI+C1sh+Q==", AppUtilities.GetMiyao("YOUR_STRING_KEY"))) Then My.Computer.FileSystem.WriteAllText(SnFilePath, mypath1, False)
             Dim myadurl As String = AppUtilities.Jiexi("myadurl:", "liuming", ReceivedCode)
@@ -168,20 +168,20 @@ zhucebiaoshiXXsudu1:
                         Exit Try
                     End If
                 End If
-                Dim mypath As String = AppUtilities.chengxuqidong & "\update.ini"
-                AppUtilities.INIWriteString("update", "GG", httpversionImprint, mypath)
-                AppUtilities.INIWriteString("update", "port", httpversionDownload, mypath)
-                AppUtilities.INIWriteString("update", "urn", httpversionDownloadNum, mypath)
-                System.Diagnostics.Process.Start(AppUtilities.chengxuqidong & "\update.exe")
+                Dim mypath As String = AppUtilities.AppPath & "\update.ini"
+                AppUtilities.SetIni("update", "GG", httpversionImprint, mypath)
+                AppUtilities.SetIni("update", "port", httpversionDownload, mypath)
+                AppUtilities.SetIni("update", "urn", httpversionDownloadNum, mypath)
+                System.Diagnostics.Process.Start(AppUtilities.AppPath & "\update.exe")
                 Me.Close()
             Else
-                If System.IO.File.Exists((AppUtilities.chengxuqidong & "\update.ini")) Then
-                    System.IO.File.Delete((AppUtilities.chengxuqidong & "\update.ini"))
+                If System.IO.File.Exists((AppUtilities.AppPath & "\update.ini")) Then
+                    System.IO.File.Delete((AppUtilities.AppPath & "\update.ini"))
                 End If
             End If
 
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
         ReceivedCode = ""
     End Sub
@@ -191,12 +191,12 @@ zhucebiaoshiXXsudu1:
                 e.KeyChar = AppUtilities.ConvertToAscII(e.KeyChar)
             End If
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
     Private Sub Button1安卓开始工作_Click(sender As System.Object, e As System.EventArgs) Handles Button1安卓开始工作.Click
         Try
-            AppUtilities.INIWriteString("config", "AutoInquirytimePort", TextBox1本机开放端口.Text, AppUtilities.pathconfig)
+            AppUtilities.SetIni("config", "AutoInquirytimePort", TextBox1本机开放端口.Text, ConfigPath)
             TextBox1本机局域网IP.Text = "http://" & ScanBuffer.Trim
             If TextBox1本机开放端口.Text.Trim = "" Then
                 MsgBox("请输入一个本机没有使用的端口.")
@@ -214,7 +214,7 @@ zhucebiaoshiXXsudu1:
                     End If
                 Catch
                 End Try
-                Me.Button1安卓开始工作.BackgroundImage = ImageResources.Red()
+                Me.Button1安卓开始工作.BackgroundImage = ResourceAssets.Red()
                 Button1安卓开始工作.Image = Nothing
                 Me.Button1安卓开始工作.Text = "等待30秒再启动"
                 Button1安卓开始工作.Enabled = False
@@ -267,14 +267,14 @@ zhucebiaoshiXXsudu1:
                 End Try
                 ScanIntervalSeconds = 30
                 Button1安卓开始工作.Text = "   工作中..."
-                Button1安卓开始工作.BackgroundImage = ImageResources.Green()
-                Button1安卓开始工作.Image = ImageResources.Rotate()
+                Button1安卓开始工作.BackgroundImage = ResourceAssets.Green()
+                Button1安卓开始工作.Image = ResourceAssets.Rotate()
             End If
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
-    Private Sub CountdownTick(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CountdownTick(ByVal sender As Object, ByVal e As EventArgs) Handles TickTimer.Tick
         Try
             If ScanIntervalSeconds < 1 Then
                 Button1安卓开始工作.Enabled = True : Button1安卓开始工作.Text = "开始工作" : TickTimer.Enabled = False : ScanIntervalSeconds = 30
@@ -290,7 +290,7 @@ zhucebiaoshiXXsudu1:
             Clipboard.SetDataObject(单号)
             MsgBox("快递工号复制成功!")
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
 
     End Sub
@@ -301,7 +301,7 @@ zhucebiaoshiXXsudu1:
             Clipboard.SetDataObject(单号)
             MsgBox("快递编号复制成功!")
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
 
 
@@ -313,7 +313,7 @@ zhucebiaoshiXXsudu1:
             Clipboard.SetDataObject(单号)
             MsgBox("快递单号复制成功!")
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
@@ -323,7 +323,7 @@ zhucebiaoshiXXsudu1:
             Clipboard.SetDataObject(单号)
             MsgBox("备注信息复制成功!")
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
@@ -334,7 +334,7 @@ zhucebiaoshiXXsudu1:
             ComboBox1搜索条件.SelectedIndex = 1
             Button1开始搜索_Click(Nothing, Nothing)
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
@@ -345,28 +345,38 @@ zhucebiaoshiXXsudu1:
             ComboBox1搜索条件.SelectedIndex = 2
             Button1开始搜索_Click(Nothing, Nothing)
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
     Private Sub 删除选中ToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles 删除选中ToolStripMenuItem.Click
         Try
             Dim id1 As Integer = DataGridView1.CurrentRow.Cells("Column1id").Value.ToString
-            Database.CunChuChuLi("DELETE FROM [danhao] where id=" & id1)
+            DatabaseHelper.ExecuteCommand("DELETE FROM [danhao] where id=" & id1)
             DataGridView1.Rows.RemoveAt(DataGridView1.CurrentRow.Index)
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
     Private Sub 清空全部数据ToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles 清空全部数据ToolStripMenuItem.Click
         Try
             If MsgBox("是否清空全部数据？将不能恢复。确定吗？", MsgBoxStyle.YesNo, "清空全部数据") = MsgBoxResult.Yes Then
-                Database.CunChuChuLi("DELETE FROM [danhao] ")
+                DatabaseHelper.ExecuteCommand("DELETE FROM [danhao] ")
                 DataGridView1.DataSource = Nothing
             End If
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
+        End Try
+    End Sub
+
+    Private Sub 查看条码详细数据ToolStripMenuItem_Click(sender As Object, e As System.EventArgs) Handles 查看条码详细数据ToolStripMenuItem.Click
+        Try
+            Dim fr As New Form2_条码详细数据
+            fr.条码 = DataGridView1.CurrentRow.Cells("Column1单号").Value.ToString
+            fr.Show()
+        Catch ex As Exception
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
@@ -381,11 +391,11 @@ zhucebiaoshiXXsudu1:
             fr.ShowDialog()
             DataGridView1.CurrentRow.Cells("Column1备注").Value = fr.TextBox1.Text
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
 
     End Sub
-    Private Sub Form1_Resize(sender As System.Object, e As System.EventArgs)
+    Private Sub Form1_Resize(sender As System.Object, e As System.EventArgs) Handles MyBase.Resize
 
         Try
             If Me.WindowState = FormWindowState.Minimized Then
@@ -402,13 +412,13 @@ zhucebiaoshiXXsudu1:
 
     End Sub
 
-    Private Sub TrayIconMouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub TrayIconMouseClick(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles TrayIcon.MouseClick
         Try
             If e.Button = System.Windows.Forms.MouseButtons.Left Then '判断是否点击鼠标左键
                 Me.ShowInTaskbar = True '先让任务栏有窗口的图标
                 Me.Show() '显示窗体
-                If AppUtilities.INIReadString("config", "Windowsize", "", AppUtilities.pathconfig).ToString <> "" Then
-                    Me.WindowState = CInt(AppUtilities.INIReadString("config", "Windowsize", "", AppUtilities.pathconfig).ToString)
+                If AppUtilities.GetIni("config", "Windowsize", "", ConfigPath).ToString <> "" Then
+                    Me.WindowState = CInt(AppUtilities.GetIni("config", "Windowsize", "", ConfigPath).ToString)
                 Else
                     Me.WindowState = FormWindowState.Normal  '使窗体正常
                 End If
@@ -417,23 +427,23 @@ zhucebiaoshiXXsudu1:
             End If
 
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
     Private Sub ToolStripStatusLabel1硬盘号_Click(sender As Object, e As System.EventArgs) Handles ToolStripStatusLabel1硬盘号.Click
         Try
-            Clipboard.SetDataObject("安_" & AppUtilities.Postxulie)
+            Clipboard.SetDataObject("安_" & AppUtilities.MachineCode)
             MsgBox("硬盘号复制成功！请粘贴给作者。")
         Catch ex As Exception
-            AppUtilities.CuoWuTiJiao(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
     Private Sub ToolStripStatusLabel1振剑软件_Click(sender As Object, e As System.EventArgs) Handles ToolStripStatusLabel1振剑软件.Click
         Try
 
-            AppUtilities.WorkWithInternet("http://forum.example/forum.php?mod=forumdisplay&fid=40")
+            AppUtilities.打开浏览器("http://forum.example/forum.php?mod=forumdisplay&fid=40")
         Catch
 
         End Try

@@ -44,7 +44,7 @@ Partial Public Class Form1
 
             Call 读取数据(tiaojianluju_String)
         Catch ex As Exception
-            wucha(ex)
+            程序日志(ex)
         End Try
     End Sub
 
@@ -54,21 +54,21 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub CheckBox1气泡提示_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1气泡提示.Click
         Try
-            设置参数("config", "qipao", CheckBox1气泡提示.Checked, gAppPath)
+            SetIni("config", "qipao", CheckBox1气泡提示.Checked, ConfigPath)
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub CheckBox1音声提示_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1音声提示.Click
         Try
-            设置参数("config", "shengyin", CheckBox1音声提示.Checked, gAppPath)
+            SetIni("config", "shengyin", CheckBox1音声提示.Checked, ConfigPath)
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub CheckBox1输出结果_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1输出结果.Click
         Try
-            设置参数("config", "Export", CheckBox1输出结果.Checked, gAppPath)
+            SetIni("config", "Export", CheckBox1输出结果.Checked, ConfigPath)
         Catch ex As Exception
         End Try
 
@@ -76,14 +76,14 @@ Partial Public Class Form1
 
     Private Sub CheckBox1自动最小化到托盘_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1自动最小化到托盘.Click
         Try
-            设置参数("config", "zuixiaohua", CheckBox1自动最小化到托盘.Checked, gAppPath)
+            SetIni("config", "zuixiaohua", CheckBox1自动最小化到托盘.Checked, ConfigPath)
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub CheckBox1开机启动_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1开机启动.Click
         Try
-            设置参数("config", "kaijiqidong", CheckBox1开机启动.Checked, gAppPath)
+            SetIni("config", "kaijiqidong", CheckBox1开机启动.Checked, ConfigPath)
             If CheckBox1开机启动.Checked Then
                 ' The -Minimize argument is passed on autostart. Writing under HKEY_LOCAL_MACHINE
                 ' needs administrator rights; a failure is swallowed after the config value is
@@ -99,7 +99,7 @@ Partial Public Class Form1
     End Sub
     Private Sub CheckBox1自动开始工作_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1自动开始工作.Click
         Try
-            设置参数("config", "Auto", CheckBox1自动开始工作.Checked, gAppPath)
+            SetIni("config", "Auto", CheckBox1自动开始工作.Checked, ConfigPath)
         Catch ex As Exception
         End Try
     End Sub
@@ -116,7 +116,7 @@ Partial Public Class Form1
                 Try
                     ScannerProcess.Close()
                 Catch ex As Exception
-                    wucha(ex)
+                    程序日志(ex)
                 End Try
 
 
@@ -159,14 +159,14 @@ Partial Public Class Form1
                 If int_kaiqisheshitou = 2 Then
                     Try
                         int_kaiqisheshitou = 0
-                        Camera.CreateCaptureWindow(Me.PictureBox1拍照.Handle, Me.PictureBox1拍照.Width, Me.PictureBox1拍照.Height)
+                        Camera.Initialize(Me.PictureBox1拍照.Handle, Me.PictureBox1拍照.Width, Me.PictureBox1拍照.Height)
                         Camera.StartWebCam()
-                        Camera.CreateCaptureWindow(Me.PictureBox1拍照.Handle, Me.PictureBox1拍照.Width, Me.PictureBox1拍照.Height)
+                        Camera.Initialize(Me.PictureBox1拍照.Handle, Me.PictureBox1拍照.Width, Me.PictureBox1拍照.Height)
                         Camera.StartWebCam()
                         Camera.CloseWebcam()
 
                     Catch ex As Exception
-                        wucha(ex)
+                        程序日志(ex)
                     End Try
 
                 End If
@@ -183,8 +183,8 @@ Partial Public Class Form1
                 Next
                 Dim boolarl As Boolean = True
 
-                If string_18 = smethod_4("2xw06ZrL+DI=", smethod_3("RR631219")) Then
-                    If string_23 = smethod_4("2xw06ZrL+DI=", smethod_3("RR631219")) Then
+                If RegistrationCode = JieMi("2xw06ZrL+DI=", GetMiyao("RR631219")) Then
+                    If MachineCode = JieMi("2xw06ZrL+DI=", GetMiyao("RR631219")) Then
 
                         boolarl = True
                     Else
@@ -202,7 +202,7 @@ Partial Public Class Form1
                 End If
 
             Catch ex As Exception
-                wucha(ex)
+                程序日志(ex)
             End Try
 
         Catch
@@ -216,7 +216,7 @@ Partial Public Class Form1
             ' The id is read first; a row without an id throws here before any update.
             Dim id_index As Integer = CInt(DataGridView1.CurrentRow.Cells("Column1id").Value.ToString)
             ' Columns 7 and 8 are matched by index, so reordering grid columns changes which field
-            ' is written. A Nothing cell value throws on ToString and goes to wucha.
+            ' is written. A Nothing cell value throws on ToString and goes to 程序日志.
             If e.ColumnIndex = 7 Then
 
                 Dim qtbeizhu_string As String = DataGridView1.CurrentRow.Cells("Column1扫描备注").Value.ToString.Replace("'", "''")
@@ -228,7 +228,7 @@ Partial Public Class Form1
                 DatabaseHelper.ExecuteCommand("UPDATE [danhao] SET  remark='" & qtbeizhu_string & "' where id=" & id_index)
             End If
         Catch ex As Exception
-            wucha(ex)
+            程序日志(ex)
 
         End Try
     End Sub
@@ -247,7 +247,7 @@ Partial Public Class Form1
 
     Private Sub ToolStripStatusLabel1欢迎联系我们_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripStatusLabel1欢迎联系我们.Click
         Try
-            打开浏览器(string_4)
+            打开浏览器(QQname)
         Catch
 
         End Try
@@ -255,9 +255,9 @@ Partial Public Class Form1
 
     Private Sub Button1下载手机端_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripStatusLabel1手机端下载.Click, Button1下载手机端.Click
         Try
-            ' A bundled installer is copied to a place the user picks. Without it, string_2 is
+            ' A bundled installer is copied to a place the user picks. Without it, shoujiduan is
             ' opened in the browser instead.
-            If My.Computer.FileSystem.FileExists(string_0 & "\安卓电脑条码扫描器（手机端）.apk") = True Then
+            If My.Computer.FileSystem.FileExists(AppPath & "\安卓电脑条码扫描器（手机端）.apk") = True Then
 
                 Dim curPath As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
                 Dim fileDia As New SaveFileDialog
@@ -266,37 +266,37 @@ Partial Public Class Form1
                 fileDia.FileName = "安卓电脑条码扫描器（手机端）.apk" '初始化第一个文件名.
                 fileDia.Title = "安卓电脑条码扫描器（手机端）" '标题..
                 If fileDia.ShowDialog = DialogResult.OK Then '返回的结果为ok保存文件
-                    My.Computer.FileSystem.CopyFile(string_0 & "\安卓电脑条码扫描器（手机端）.apk", fileDia.FileName)
+                    My.Computer.FileSystem.CopyFile(AppPath & "\安卓电脑条码扫描器（手机端）.apk", fileDia.FileName)
                     MsgBox("下载成功!")
                 End If
 
             Else
-                打开浏览器(string_2)
+                打开浏览器(shoujiduan)
             End If
         Catch ex As Exception
-            wucha(ex)
+            程序日志(ex)
         End Try
 
     End Sub
 
     Private Sub ToolStripStatusLabel1程序注册_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripStatusLabel1程序注册.Click
         Try
-            Dim 程序注册_ As New 程序注册
+            Dim 程序注册_ As New 输入注册
             程序注册_.ShowDialog()
         Catch ex As Exception
-            wucha(ex)
+            程序日志(ex)
         End Try
     End Sub
 
     Private Sub ToolStripStatusLabel1使用教程_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripStatusLabel1使用教程.Click
         Try
-            打开浏览器(string_27)
+            打开浏览器(shiyongjiaocheng)
         Catch ex As Exception
-            wucha(ex)
+            程序日志(ex)
         End Try
     End Sub
 
-    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Try
             Try
                 ' The hook is stopped only when scanner input is enabled, matching when it was
@@ -320,7 +320,7 @@ Partial Public Class Form1
 
     Private Sub CheckBox1过虑重启记录_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1过虑重启记录.Click
         Try
-            设置参数("config", "guolvzhongqijilu", CheckBox1过虑重启记录.Checked, gAppPath)
+            SetIni("config", "guolvzhongqijilu", CheckBox1过虑重启记录.Checked, ConfigPath)
             ' Filtering restart records and the stock-count panel are mutually exclusive; the
             ' panel is disabled while the filter is on.
             If CheckBox1过虑重启记录.Checked Then
@@ -334,7 +334,7 @@ Partial Public Class Form1
 
     Private Sub CheckBox1输出到光标后面加回车_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1输出到光标后面加回车.Click
         Try
-            设置参数("config", "huiche", CheckBox1输出到光标后面加回车.Checked, gAppPath)
+            SetIni("config", "huiche", CheckBox1输出到光标后面加回车.Checked, ConfigPath)
         Catch ex As Exception
         End Try
     End Sub
@@ -453,7 +453,7 @@ Partial Public Class Form1
                         Process.Start(str_import_str2)
                     End If
                 Catch ex As Exception
-                    wucha(ex)
+                    程序日志(ex)
                 Finally
                     ' Closing again in Finally releases the file when a row write throws before
                     ' the closes above.
@@ -463,7 +463,7 @@ Partial Public Class Form1
                 End Try
             End If
         Catch ex As Exception
-            wucha(ex)
+            程序日志(ex)
 
         End Try
 
@@ -476,6 +476,18 @@ Partial Public Class Form1
     ''' The new thread only forwards to the UI thread with Invoke, so the export runs on the UI
     ''' thread and this thread waits until it returns. Any failure here is swallowed.
     ''' </summary>
+    Private Sub ApplyGridLayout1()
+        ExportGridToFile(DataGridView1, 1, 0)
+    End Sub
+
+    Private Sub ApplyGridLayout2()
+        ExportGridToFile(DataGridView1, 2, 1)
+    End Sub
+
+    Private Sub ApplyGridLayout3()
+        ExportGridToFile(DataGridView1, 2, 2)
+    End Sub
+
     Public Sub 导出线程()
 
         Try
@@ -509,14 +521,14 @@ Partial Public Class Form1
             ProgressBar1进度条.Visible = True
 
             ' With an empty grid this is -1, which ProgressBar.Maximum rejects. The exception goes
-            ' to wucha and no export thread starts.
+            ' to 程序日志 and no export thread starts.
             Me.ProgressBar1进度条.Maximum = DataGridView1.RowCount - 1
             ProgressBar1进度条.Value = 0
             Dim aThread As New Thread(New ThreadStart(AddressOf 导出线程))
 
             aThread.Start()
         Catch ex As Exception
-            wucha(ex)
+            程序日志(ex)
         End Try
     End Sub
 
@@ -532,7 +544,7 @@ Partial Public Class Form1
             aThread.Start()
 
         Catch ex As Exception
-            wucha(ex)
+            程序日志(ex)
         End Try
     End Sub
 
@@ -547,7 +559,7 @@ Partial Public Class Form1
                 aThread.Start()
 
             Catch ex As Exception
-                wucha(ex)
+                程序日志(ex)
             End Try
         Catch
 
@@ -556,7 +568,7 @@ Partial Public Class Form1
 
     Private Sub CheckBox1直接打开二维码网址_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1直接打开二维码网址.Click
         Try
-            设置参数("config", "erweimawangzhi", CheckBox1直接打开二维码网址.Checked, gAppPath)
+            SetIni("config", "erweimawangzhi", CheckBox1直接打开二维码网址.Checked, ConfigPath)
 
 
         Catch ex As Exception
@@ -569,16 +581,51 @@ Partial Public Class Form1
 
 
         Catch ex As Exception
-            wucha(ex)
+            程序日志(ex)
         End Try
     End Sub
 
     Private Sub CheckBox1粘贴方式_Click(sender As Object, e As EventArgs) Handles CheckBox1粘贴方式.Click
         Try
-            设置参数("config", "CopyOR", CheckBox1粘贴方式.Checked, gAppPath)
+            SetIni("config", "CopyOR", CheckBox1粘贴方式.Checked, ConfigPath)
 
         Catch ex As Exception
 
+        End Try
+    End Sub
+
+    Private Sub ComboBox1叮咚_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ComboBox1叮咚.SelectionChangeCommitted
+        Try
+            SetIni("config", "dingdong", ComboBox1叮咚.SelectedIndex, ConfigPath)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ComboBox1判断_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ComboBox1判断.SelectionChangeCommitted
+        Try
+            SetIni("config", "panduan", ComboBox1判断.SelectedIndex, ConfigPath)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub TextBox1判断_TextChanged(sender As Object, e As EventArgs) Handles TextBox1判断.TextChanged
+        Try
+            SetIni("config", "panduanstr", TextBox1判断.Text, ConfigPath)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ComboBox1出入库_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ComboBox1出入库.SelectionChangeCommitted
+        Try
+            SetIni("config", "pandianfangshi", ComboBox1出入库.SelectedIndex, ConfigPath)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub ComboBox扫描枪数据接收方式_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles ComboBox扫描枪数据接收方式.SelectionChangeCommitted
+        Try
+            SetIni("config", "SaoMiaoQiangFangShi", ComboBox扫描枪数据接收方式.SelectedIndex, ConfigPath)
+        Catch ex As Exception
         End Try
     End Sub
 
@@ -602,14 +649,14 @@ Partial Public Class Form1
 
     Private Sub CheckBox1接收扫描枪数据_Click(sender As Object, e As EventArgs) Handles CheckBox1接收扫描枪数据.Click
         Try
-            设置参数("config", "SaoMiaoQiangIO", CheckBox1接收扫描枪数据.Checked, gAppPath)
+            SetIni("config", "SaoMiaoQiangIO", CheckBox1接收扫描枪数据.Checked, ConfigPath)
             If CheckBox1接收扫描枪数据.Checked Then
                 Panel接收扫描枪数据.Visible = True
                 ' An empty value means the mode was never saved, so index 0 is selected and
                 ' written back below.
-                Dim fangShi_string As String = 对注册表进行的读操作("config", "SaoMiaoQiangFangShi", "", gAppPath).ToString
+                Dim fangShi_string As String = GetIni("config", "SaoMiaoQiangFangShi", "", ConfigPath).ToString
                 If fangShi_string <> "" Then
-                    ComboBox扫描枪数据接收方式.SelectedIndex = CInt(对注册表进行的读操作("config", "SaoMiaoQiangFangShi", "", gAppPath).ToString)
+                    ComboBox扫描枪数据接收方式.SelectedIndex = CInt(GetIni("config", "SaoMiaoQiangFangShi", "", ConfigPath).ToString)
                     ' Direct port mode reads through the hook, so the manual text box is disabled.
                     ' The message tells the user a restart is needed for the mode to take effect.
                     If ComboBox扫描枪数据接收方式.Text = "端口直接接收方式" Then
@@ -626,7 +673,7 @@ Partial Public Class Form1
                 Else
                     TextBox扫描枪数据.Enabled = True
                     ComboBox扫描枪数据接收方式.SelectedIndex = 0
-                    设置参数("config", "SaoMiaoQiangFangShi", ComboBox扫描枪数据接收方式.SelectedIndex, gAppPath)
+                    SetIni("config", "SaoMiaoQiangFangShi", ComboBox扫描枪数据接收方式.SelectedIndex, ConfigPath)
 
                 End If
 

@@ -152,7 +152,7 @@ Partial Public Class Form1
     Dim ScanCount As Integer = 0
     Dim ScanResultFile As String = ""
 
-    Dim SnFilePath As String = AppUtilities.string_0 & "\zbarcam\SN.txt"
+    Dim SnFilePath As String = AppUtilities.AppPath & "\zbarcam\SN.txt"
     Dim CameraEnabled As Boolean = False
     Dim IsWorking As Boolean = False
     Dim ScanInputText As String = ""
@@ -162,6 +162,9 @@ Partial Public Class Form1
     Dim WindowHandle As IntPtr
 
     Dim Camera As cVideo = New cVideo()
+    Dim int_kaiqisheshitou As Integer = 0
+    Delegate Sub ScanCodeHandler(ByVal data As String)
+    Delegate Sub BarCodeHandler(ByVal barCodes As SaomiaoTest2.BardCodeHooK.BarCodes)
     ''' <summary>
     ''' This starts at the moment the form is constructed, not at DateTime.MinValue.
     ''' </summary>

@@ -24,7 +24,7 @@ Public Class Form2_条码详细数据
             Next
             Label1统计.Text = "统计:" & shuliang & "个"
         Catch ex As Exception
-            ErrorLogger.smethod_7(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
@@ -73,7 +73,7 @@ Public Class Form2_条码详细数据
             End If
             读取数据(sqlstr1)
         Catch ex As Exception
-            ErrorLogger.smethod_7(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
@@ -86,10 +86,10 @@ Public Class Form2_条码详细数据
                 Dim m_thread As New System.Threading.Thread(AddressOf 导出线程)
                 m_thread.Start()
             Catch ex As Exception
-                ErrorLogger.smethod_7(ex)
+                AppUtilities.程序日志(ex)
             End Try
         Catch ex As Exception
-            ErrorLogger.smethod_7(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
     Private Sub 导出表格(ByVal dgv As DataGridView, ByVal 文件类型 As Integer, ByVal 导出模式 As Integer)
@@ -156,14 +156,14 @@ Public Class Form2_条码详细数据
                         System.Diagnostics.Process.Start(file_path)
                     End If
                 Catch ex As Exception
-                    ErrorLogger.smethod_7(ex)
+                    AppUtilities.程序日志(ex)
                 Finally
                     writer.Close()
                     stream.Close()
                 End Try
             End If
         Catch ex As Exception
-            ErrorLogger.smethod_7(ex)
+            AppUtilities.程序日志(ex)
         End Try
         ProgressBar1进度条.Visible = False
     End Sub

@@ -63,7 +63,7 @@ Partial Class 输入注册
         '
         'Button1确定保存注册码
         '
-        Me.Button1确定保存注册码.BackgroundImage = ImageResources.ImageA57()
+        Me.Button1确定保存注册码.BackgroundImage = ResourceAssets.ImageA57()
         Me.Button1确定保存注册码.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.Button1确定保存注册码.FlatStyle = System.Windows.Forms.FlatStyle.Popup
         Me.Button1确定保存注册码.ForeColor = System.Drawing.Color.White
@@ -81,7 +81,7 @@ Partial Class 输入注册
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.BackgroundImage = ImageResources.FormBackground()
+        Me.BackgroundImage = ResourceAssets.FormBackground()
         Me.ClientSize = New System.Drawing.Size(463, 190)
         Me.Controls.Add(Me.Panel1)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle

@@ -1,5 +1,5 @@
 Public Class 输入注册
-    Private snFilePath As String = AppUtilities.string_0 & "\zbarcam\SN.txt"
+    Private snFilePath As String = AppUtilities.AppPath & "\zbarcam\SN.txt"
     Private Sub 输入注册_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
     End Sub
@@ -9,7 +9,7 @@ Public Class 输入注册
             Timer1.Enabled = False
             ' False overwrites any earlier code; trimming drops edge spaces and line breaks.
             My.Computer.FileSystem.WriteAllText(snFilePath, TextBox1.Text.Trim, False)
-            MsgBox(AppUtilities.smethod_4("ASyfV1q6JHoKvwG6uJEiW0usFYRBj/efJuGQ242G73bGm/174Gyirg==", AppUtilities.smethod_3("RR631219")), 0, Nothing)
+            MsgBox(AppUtilities.JieMi("ASyfV1q6JHoKvwG6uJEiW0usFYRBj/efJuGQ242G73bGm/174Gyirg==", AppUtilities.GetMiyao("RR631219")), 0, Nothing)
             Me.Close()
         Catch ex As Exception
         End Try

@@ -13,27 +13,27 @@ Public Class 程序升级
             ' Cancel.
             Me.DialogResult = Windows.Forms.DialogResult.OK
         Catch exc As Exception
-            ErrorLogger.Ex(exc)
+            AppUtilities.程序日志(exc)
         End Try
     End Sub
 
     Private Sub Button2转到网盘升级_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2转到网盘升级.Click
         Try
             ' The page opens before the form closes, and the caller sees Cancel, not OK.
-            ErrorLogger.GoUrl(ErrorLogger.在线下载)
+            AppUtilities.打开浏览器(AppUtilities.wangpanshengji)
             Me.Close()
         Catch exc As Exception
-            ErrorLogger.Ex(exc)
+            AppUtilities.程序日志(exc)
         End Try
 
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         Try
-            ErrorLogger.GoUrl("http://www.software-vendor.example/")
+            AppUtilities.打开浏览器("http://www.software-vendor.example/")
             Me.Close()
         Catch exc As Exception
-            ErrorLogger.Ex(exc)
+            AppUtilities.程序日志(exc)
         End Try
     End Sub
 End Class

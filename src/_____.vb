@@ -94,7 +94,7 @@ Public Class 摄像头识别
             End With
             scanProcess.WaitForExit()
         Catch ex As Exception
-            ErrorLogger.程序跟踪记录(ex.Message.ToString & vbNewLine & ex.StackTrace.ToString)
+            AppUtilities.程序日志(ex.Message.ToString & vbNewLine & ex.StackTrace.ToString)
 
         End Try
     End Sub
@@ -108,18 +108,18 @@ Public Class 摄像头识别
             If Form1.CheckBox1音声提示.Checked Then Beep(Music.[Do], 300)
 
             If Form1.CheckBox1气泡提示.Checked Then
-                Form1.NotifyIcon1.BalloonTipIcon = ToolTipIcon.Info
-                Form1.NotifyIcon1.BalloonTipTitle = "安卓电脑条码扫描器"
-                Form1.NotifyIcon1.BalloonTipText = "获取单号:" & 条码
+                Form1.TrayIcon.BalloonTipIcon = ToolTipIcon.Info
+                Form1.TrayIcon.BalloonTipTitle = "安卓电脑条码扫描器"
+                Form1.TrayIcon.BalloonTipText = "获取单号:" & 条码
 
-                Form1.NotifyIcon1.ShowBalloonTip(700)
+                Form1.TrayIcon.ShowBalloonTip(700)
                 System.Threading.Thread.Sleep(700)
-                Form1.NotifyIcon1.Visible = False
-                Form1.NotifyIcon1.Visible = True
+                Form1.TrayIcon.Visible = False
+                Form1.TrayIcon.Visible = True
             End If
             Dim caozuo As Boolean = True
-            If ErrorLogger.序列号 = ErrorLogger.解密字符串("2xw06ZrL+DI=", ErrorLogger.生成密钥("RR631219")) Then
-                If ErrorLogger.序列号4 = ErrorLogger.解密字符串("2xw06ZrL+DI=", ErrorLogger.生成密钥("RR631219")) Then
+            If AppUtilities.RegistrationCode = AppUtilities.JieMi("2xw06ZrL+DI=", AppUtilities.GetMiyao("RR631219")) Then
+                If AppUtilities.MachineCode = AppUtilities.JieMi("2xw06ZrL+DI=", AppUtilities.GetMiyao("RR631219")) Then
                     caozuo = True
                 Else
                     caozuo = True
@@ -163,7 +163,7 @@ Public Class 摄像头识别
                 End If
             End If
         Catch ex As Exception
-            ErrorLogger.程序跟踪记录(ex)
+            AppUtilities.程序日志(ex)
         End Try
 
     End Sub
@@ -213,7 +213,7 @@ Public Class 摄像头识别
             Timer2.Interval = 1000
             Label1倒时计.Text = countdown
         Catch ex As Exception
-            ErrorLogger.程序跟踪记录(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
@@ -240,11 +240,11 @@ Public Class 摄像头识别
                     Panel1框.Enabled = False
                     PictureBox1闪灯.Visible = False
                 Catch ex As Exception
-                    ErrorLogger.程序跟踪记录(ex)
+                    AppUtilities.程序日志(ex)
                 End Try
             End If
         Catch ex As Exception
-            ErrorLogger.程序跟踪记录(ex)
+            AppUtilities.程序日志(ex)
         End Try
 
     End Sub
@@ -256,13 +256,13 @@ Public Class 摄像头识别
             Try
                 scanProcess.Close()
             Catch ex As Exception
-                ErrorLogger.程序跟踪记录(ex)
+                AppUtilities.程序日志(ex)
             End Try
 
             Try
                 SendMessage(zbarWindow, WM_CLOSE, 0, 0)
             Catch ex As Exception
-                ErrorLogger.程序跟踪记录(ex)
+                AppUtilities.程序日志(ex)
             End Try
 
             Try
@@ -290,7 +290,7 @@ Public Class 摄像头识别
             End Try
             Call 读取数据("")
         Catch ex As Exception
-            ErrorLogger.程序跟踪记录(ex)
+            AppUtilities.程序日志(ex)
         End Try
         Process.GetCurrentProcess.Kill()
 
@@ -318,13 +318,13 @@ Public Class 摄像头识别
             Catch
             End Try
             Dim dt As DataTable = DatabaseHelper.ExecuteQuery("SELECT * FROM [danhao] where 1=1 " & sqlstr & " ORDER BY id DESC ")
-            Form1.DataGridViewTextBoxColumn1.DataPropertyName = "id"
+            Form1.DefaultTextColumn.DataPropertyName = "id"
             Form1.Column1单号.DataPropertyName = "danhao"
             Form1.Column1时间.DataPropertyName = "time"
             Form1.Column1备注.DataPropertyName = "remark"
             Form1.DataGridView1.DataSource = dt
         Catch ex As Exception
-            ErrorLogger.程序跟踪记录(ex)
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
