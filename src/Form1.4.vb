@@ -161,7 +161,7 @@ shoujian:
                 Me._lastScanTime = Date.Now.ToString("yyyy-MM-dd HH:mm:ss")
                 If ScanResultFile <> AppUtilities.JieMi("2xw06ZrL+DI=", AppUtilities.GetMiyao("YOUR_KEY")) Then
                     Select Case danhao
-                        Case "TestOk"
+                        Case "TestOk", "TestOK"
                             Beep(523, 300)
                             Me.TrayIcon.Visible = False
                             Me.TrayIcon.Visible = True

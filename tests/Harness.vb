@@ -204,7 +204,7 @@ Module Harness
     ''' Sends the request that the phone sends and returns the answer's body.
     ''' </summary>
     Public Function Phone(ByVal port As Integer, ByVal action As String) As String
-        Using client As New TcpClient("127.0.0.1", port)
+        Using client As New TcpClient("127.0.0.1", port) With {.ReceiveTimeout = 20000}
             Dim request As Byte() = System.Text.Encoding.UTF8.GetBytes("GET /?action=" & action & " HTTP/1.1" & vbCrLf & "Host: 127.0.0.1" & vbCrLf & vbCrLf)
             client.GetStream.Write(request, 0, request.Length)
             Dim answer As String = New StreamReader(client.GetStream).ReadToEnd()
@@ -222,7 +222,7 @@ Module Harness
     End Function
 
     Public Sub Handled(ByVal port As Integer)
-        Using client As New TcpClient("127.0.0.1", port)
+        Using client As New TcpClient("127.0.0.1", port) With {.ReceiveTimeout = 20000}
             Dim request As Byte() = System.Text.Encoding.UTF8.GetBytes("GET /?action= HTTP/1.1" & vbCrLf & vbCrLf)
             client.GetStream.Write(request, 0, request.Length)
             client.GetStream.ReadByte()

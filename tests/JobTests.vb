@@ -57,6 +57,8 @@ Public Class JobTests
                End Sub)
         Assert.Equal(main.TextBox1本机局域网IP.Text & ":" & port, address)
         Assert.Equal("OK:TestOK", Scan(port, "TestOK&Ghao=123&Bhao=ABc"))
+        Assert.Equal("连接成功-安卓电脑条码扫描器", OnUi(Function() main.TrayIcon.BalloonTipTitle))
+        Assert.Empty(Rows("SELECT * FROM [danhao]"))
     End Sub
 
     <Fact>
