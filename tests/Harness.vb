@@ -204,12 +204,25 @@ Module Harness
     ''' Sends the request that the phone sends and returns the answer's body.
     ''' </summary>
     Public Function Phone(ByVal port As Integer, ByVal action As String) As String
-        Using client As New TcpClient("127.0.0.1", port) With {.ReceiveTimeout = 20000}
+        Using client As TcpClient = Connect(port)
             Dim request As Byte() = System.Text.Encoding.UTF8.GetBytes("GET /?action=" & action & " HTTP/1.1" & vbCrLf & "Host: 127.0.0.1" & vbCrLf & vbCrLf)
             client.GetStream.Write(request, 0, request.Length)
             Dim answer As String = New StreamReader(client.GetStream).ReadToEnd()
             Return answer.Substring(answer.IndexOf(vbCrLf & vbCrLf) + 4)
         End Using
+    End Function
+
+    ''' <summary>
+    ''' Connects as the phone does, trying again while the listener is still (re)starting.
+    ''' </summary>
+    Private Function Connect(ByVal port As Integer) As TcpClient
+        Return WaitFor(Function()
+                           Try
+                               Return New TcpClient("127.0.0.1", port) With {.ReceiveTimeout = 20000}
+                           Catch ex As SocketException
+                               Return Nothing
+                           End Try
+                       End Function)
     End Function
 
     ''' <summary>
@@ -222,7 +235,7 @@ Module Harness
     End Function
 
     Public Sub Handled(ByVal port As Integer)
-        Using client As New TcpClient("127.0.0.1", port) With {.ReceiveTimeout = 20000}
+        Using client As TcpClient = Connect(port)
             Dim request As Byte() = System.Text.Encoding.UTF8.GetBytes("GET /?action= HTTP/1.1" & vbCrLf & vbCrLf)
             client.GetStream.Write(request, 0, request.Length)
             client.GetStream.ReadByte()
