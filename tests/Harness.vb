@@ -175,6 +175,13 @@ Module Harness
         Return DatabaseHelper.ExecuteQuery(sql).Rows
     End Function
 
+    ''' <summary>
+    ''' The values that the main window's history grid shows in a column, top to bottom.
+    ''' </summary>
+    Public Function GridColumn(ByVal main As Form1, ByVal column As String) As String()
+        Return OnUi(Function() main.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(column).Value)).ToArray())
+    End Function
+
     Public Function ErrorLog() As String
         Return If(File.Exists(InFolder("Error.txt")), File.ReadAllText(InFolder("Error.txt")), "")
     End Function

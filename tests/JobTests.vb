@@ -254,8 +254,4 @@ Public Class JobTests
             If Not program.HasExited Then program.Kill()
         End Try
     End Sub
-
-    Private Function GridColumn(ByVal main As Form1, ByVal column As String) As String()
-        Return OnUi(Function() main.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells(column).Value)).ToArray())
-    End Function
 End Class

@@ -150,7 +150,7 @@ Public Class RuleTests
                                   If until.HasValue Then main.DateTimePicker1结束时间.Value = until.Value
                               End Sub)
                          Click(main.Button1开始搜索)
-                         Return OnUi(Function() main.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(r) CStr(r.Cells("Column1单号").Value)).OrderBy(Function(c) c).ToArray())
+                         Return GridColumn(main, "Column1单号").OrderBy(Function(c) c).ToArray()
                      End Function
         Assert.Equal({"N1"}, search(0, "1", Nothing, Nothing))
         Assert.Equal({"N2"}, search(1, "GN2", Nothing, Nothing))
