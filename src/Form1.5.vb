@@ -272,8 +272,10 @@ Partial Public Class Form1
 
             End Try
             If CheckBox1自动最小化到托盘.Checked = True Then
-                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide)) '隐藏窗口
-                Me.ShowInTaskbar = False '隐藏任务栏图标
+                Me.BeginInvoke(New MethodInvoker(Sub()
+                                                     Me.ShowInTaskbar = False '隐藏任务栏图标
+                                                     Me.Hide() '隐藏窗口
+                                                 End Sub))
                 TrayIcon.BalloonTipIcon = ToolTipIcon.Info
                 TrayIcon.BalloonTipTitle = "恒源安卓电脑条码扫描器"
                 TrayIcon.BalloonTipText = "点击这里的图标将显示《恒源安卓电脑条码扫描器》窗口。"

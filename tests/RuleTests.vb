@@ -18,6 +18,8 @@ Public Class RuleTests
     Public Sub StoppingCountsDownAndStartingAgainReceivesAgain()
         Dim main = Start()
         Dim port = Listen(main)
+        ' Stopped while it is waiting for a phone, as a user stops it, not while it is starting.
+        Handled(port)
         Click(main.Button1安卓开始工作)
         Assert.Equal({"等待30秒再启动", "False"}, OnUi(Function() {main.Button1安卓开始工作.Text, CStr(main.Button1安卓开始工作.Enabled)}))
         For tick = 0 To 30
@@ -197,7 +199,12 @@ Public Class RuleTests
     Public Sub StartOptionsHideToTheTrayOrStartListeningAndTheRunKeyIsWritten()
         Dim main = Start(Sub() File.WriteAllText(InFolder("UserConfig.ini"), "[config]" & vbLf & "zuixiaohua=True" & vbLf & "SaoMiaoQiangIO=True" & vbLf & "SaoMiaoQiangFangShi=1" & vbLf))
         WaitFor(Function() Not OnUi(Function() main.Visible))
+        ' Mono can read Visible False while the window is still shown, so the display is asked.
+        Threading.Thread.Sleep(1000)
+        Assert.Equal("", Xdotool("search --onlyvisible --name V5\.2"))
         Assert.False(OnUi(Function() main.TextBox扫描枪数据.Enabled))
+        Raise(main.TrayIcon, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+        WaitFor(Function() Xdotool("search --onlyvisible --name V5\.2") <> "")
         Dim port = FreePort()
         File.WriteAllText(InFolder("UserConfig.ini"), "[config]" & vbLf & "Auto=True" & vbLf & "AutoInquirytimePort=" & port & vbLf)
         main = Restart()
