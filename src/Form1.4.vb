@@ -36,13 +36,15 @@ ReStart:
                     Dim gongzuohao As String = AppUtilities.Jiexi("Ghao=", "Bhao", s).Trim
                     Dim beizhu As String = AppUtilities.Jiexi("Bhao=", "HTTP", s & "HTTP").Trim
                     Beep(523, 300)
-                    Me.TrayIcon.Visible = False
-                    Me.TrayIcon.Visible = True
-                    Me.ToolStripStatusLabel1状态.Text = "状态：工号：" & gongzuohao & "，编号：" & beizhu & "，可以开始正常工作"
-                    Me.TrayIcon.BalloonTipIcon = ToolTipIcon.Info
-                    Me.TrayIcon.BalloonTipTitle = "一台设备连接成功"
-                    Me.TrayIcon.BalloonTipText = "工号：" & gongzuohao & "，编号：" & beizhu & "，可以开始正常工作"
-                    Me.TrayIcon.ShowBalloonTip(700)
+                    Me.Invoke(New MethodInvoker(Sub()
+                                                    Me.TrayIcon.Visible = False
+                                                    Me.TrayIcon.Visible = True
+                                                    Me.ToolStripStatusLabel1状态.Text = "状态：工号：" & gongzuohao & "，编号：" & beizhu & "，可以开始正常工作"
+                                                    Me.TrayIcon.BalloonTipIcon = ToolTipIcon.Info
+                                                    Me.TrayIcon.BalloonTipTitle = "一台设备连接成功"
+                                                    Me.TrayIcon.BalloonTipText = "工号：" & gongzuohao & "，编号：" & beizhu & "，可以开始正常工作"
+                                                    Me.TrayIcon.ShowBalloonTip(700)
+                                                End Sub))
                 Else
                     Me.SendTextResponse(socket, "OK:" & AppUtilities.Jiexi("action=", "&Ghao", "action=" & s), "200 OK", "text/html")
                     Me.Invoke(New ScanCodeHandler(AddressOf Me.ProcessScanData), New Object() {s.ToString()})

@@ -5,6 +5,8 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Mono raises Load again when ShowInTaskbar changes; the start runs once.
+        If IsListening Then Exit Sub
         Try
             Dim f2 = New 程序启动()
             f2.Show()

@@ -196,18 +196,20 @@ Public Class RuleTests
     End Sub
 
     <Fact>
-    Public Sub StartOptionsHideToTheTrayOrStartListeningAndTheRunKeyIsWritten()
-        Dim main = Start(Sub() File.WriteAllText(InFolder("UserConfig.ini"), "[config]" & vbLf & "zuixiaohua=True" & vbLf & "SaoMiaoQiangIO=True" & vbLf & "SaoMiaoQiangFangShi=1" & vbLf))
+    Public Sub StartOptionsHideToTheTrayAndStartListeningAndTheRunKeyIsWritten()
+        Dim port = FreePort()
+        Dim main = Start(Sub() File.WriteAllText(InFolder("UserConfig.ini"), "[config]" & vbLf & "zuixiaohua=True" & vbLf & "Auto=True" & vbLf & "AutoInquirytimePort=" & port & vbLf & "SaoMiaoQiangIO=True" & vbLf & "SaoMiaoQiangFangShi=1" & vbLf))
         WaitFor(Function() Not OnUi(Function() main.Visible))
         ' Mono can read Visible False while the window is still shown, so the display is asked.
         Threading.Thread.Sleep(1000)
         Assert.Equal("", Xdotool("search --onlyvisible --name V5\.2"))
         Assert.False(OnUi(Function() main.TextBox扫描枪数据.Enabled))
+        Assert.Equal("OK:yunxulianjie", Scan(port, "hujiaozhuji&Ghao=G1&Bhao=B1"))
         Raise(main.TrayIcon, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
         WaitFor(Function() Xdotool("search --onlyvisible --name V5\.2") <> "")
-        Dim port = FreePort()
-        File.WriteAllText(InFolder("UserConfig.ini"), "[config]" & vbLf & "Auto=True" & vbLf & "AutoInquirytimePort=" & port & vbLf)
-        main = Restart()
+        ' Once back, the window stays and the listener goes on.
+        Threading.Thread.Sleep(4000)
+        Assert.NotEqual("", Xdotool("search --onlyvisible --name V5\.2"))
         Assert.Equal("OK:AUTO", Scan(port, "AUTO" & Fields))
         Click(main.CheckBox1开机启动)
         Assert.Equal(Application.ExecutablePath & " -Minimize", My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Run", "安卓电脑条码扫描器", ""))
