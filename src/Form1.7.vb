@@ -472,10 +472,6 @@ Partial Public Class Form1
     End Sub
 
 
-    ''' <summary>
-    ''' The new thread only forwards to the UI thread with Invoke, so the export runs on the UI
-    ''' thread and this thread waits until it returns. Any failure here is swallowed.
-    ''' </summary>
     Private Sub ApplyGridLayout1()
         ExportGridToFile(DataGridView1, 1, 0)
     End Sub
@@ -488,6 +484,10 @@ Partial Public Class Form1
         ExportGridToFile(DataGridView1, 2, 2)
     End Sub
 
+    ''' <summary>
+    ''' The new thread only forwards to the UI thread with Invoke, so the export runs on the UI
+    ''' thread and this thread waits until it returns. Any failure here is swallowed.
+    ''' </summary>
     Public Sub 导出线程()
 
         Try
