@@ -22,18 +22,19 @@ Module DatabaseHelper
     Public Function ExecuteQuery(ByVal SQL As String) As DataTable
         Try
             Dim sbSQL As New StringBuilder
-            Dim con As OleDbConnection = New OleDbConnection
-            con.ConnectionString = GetConnectionString()
-            con.Open()
+            Using con As OleDbConnection = New OleDbConnection
+                con.ConnectionString = GetConnectionString()
+                con.Open()
 
-            Dim dataset As DataTable
-            sbSQL.Append(SQL)
-            Dim cmd As OleDbCommand = New OleDbCommand(sbSQL.ToString(), con)
-            Dim sda As OleDbDataAdapter = New OleDbDataAdapter(cmd)
-            dataset = New DataTable
-            sda.Fill(dataset)
-            con.Close()
-            Return dataset
+                Dim dataset As DataTable
+                sbSQL.Append(SQL)
+                Dim cmd As OleDbCommand = New OleDbCommand(sbSQL.ToString(), con)
+                Dim sda As OleDbDataAdapter = New OleDbDataAdapter(cmd)
+                dataset = New DataTable
+                sda.Fill(dataset)
+                con.Close()
+                Return dataset
+            End Using
         Catch ex As Exception
             ' On failure the SQL and the error are logged and an empty table is returned, so
             ' callers cannot tell an error from a query with no rows.
@@ -46,13 +47,14 @@ Module DatabaseHelper
     Public Function ExecuteCommand(ByVal SQL As String) As Boolean
         Try
             Dim sbSQL As New StringBuilder
-            Dim con As OleDbConnection = New OleDbConnection
-            con.ConnectionString = GetConnectionString()
-            con.Open()
-            sbSQL.Append(SQL)
-            Dim cmd As OleDbCommand = New OleDbCommand(sbSQL.ToString(), con)
-            cmd.ExecuteNonQuery()
-            con.Close()
+            Using con As OleDbConnection = New OleDbConnection
+                con.ConnectionString = GetConnectionString()
+                con.Open()
+                sbSQL.Append(SQL)
+                Dim cmd As OleDbCommand = New OleDbCommand(sbSQL.ToString(), con)
+                cmd.ExecuteNonQuery()
+                con.Close()
+            End Using
             Return True
         Catch ex As Exception
             ' Returns False only when opening or executing throws.
@@ -67,28 +69,29 @@ Module DatabaseHelper
     Public Function ExecuteInsertAndGetId(ByVal sql As String) As Integer
 
         Try
-            Dim Conn As OleDbConnection = New OleDbConnection(GetConnectionString())
-            Dim Command As OleDbCommand = New OleDbCommand(sql, Conn)
-            Conn.Open()
-            Command.Connection = Conn
-            ' Zero affected rows returns 0, so callers treat 0 as "no new ID".
-            If Command.ExecuteNonQuery > 0 Then
-                ' Jet keeps @@identity per connection, so it must run on the same open connection
-                ' as the insert.
-                Dim sqlid As OleDbCommand = New OleDbCommand("select @@identity ", Conn)
-                Dim Id As Integer
-                Try
-                    ' A null or non-numeric result becomes 0 rather than an error.
-                    Id = CInt(sqlid.ExecuteScalar())
-                Catch
-                    Id = 0
-                End Try
-                Conn.Close()
-                Return Id
-            Else
-                Conn.Close()
-                Return 0
-            End If
+            Using Conn As OleDbConnection = New OleDbConnection(GetConnectionString())
+                Dim Command As OleDbCommand = New OleDbCommand(sql, Conn)
+                Conn.Open()
+                Command.Connection = Conn
+                ' Zero affected rows returns 0, so callers treat 0 as "no new ID".
+                If Command.ExecuteNonQuery > 0 Then
+                    ' Jet keeps @@identity per connection, so it must run on the same open connection
+                    ' as the insert.
+                    Dim sqlid As OleDbCommand = New OleDbCommand("select @@identity ", Conn)
+                    Dim Id As Integer
+                    Try
+                        ' A null or non-numeric result becomes 0 rather than an error.
+                        Id = CInt(sqlid.ExecuteScalar())
+                    Catch
+                        Id = 0
+                    End Try
+                    Conn.Close()
+                    Return Id
+                Else
+                    Conn.Close()
+                    Return 0
+                End If
+            End Using
         Catch ex As Exception
             AppUtilities.程序日志(sql)
             AppUtilities.程序日志(ex)

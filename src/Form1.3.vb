@@ -14,9 +14,8 @@ Partial Public Class Form1
             Dim hostName As String = System.Net.Dns.GetHostName
             Dim iPHostEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(hostName)
             If iPHostEntry.AddressList.Length > 1 Then
-                ' The seed is 15 characters long, so only addresses shorter than 15 characters can
-                ' replace it. If every address is 15 or more characters, this seed string itself
-                ' is returned.
+                ' The seed is only a placeholder: the first address replaces it, and a later one
+                ' only when it is shorter, so the shortest address of the host is returned.
                 Dim address As String = "255.255.255.255"
                 Dim iPAddress() As System.Net.IPAddress = iPHostEntry.AddressList
                 Dim iPAddress2 As System.Net.IPAddress
@@ -24,7 +23,7 @@ Partial Public Class Form1
                 For Each iPAddress2 In iPAddress
                     ' The comparison is strict, so among addresses of equal length the first one
                     ' in AddressList is kept.
-                    If iPAddress2.ToString.Length < address.Length Then
+                    If address = "255.255.255.255" OrElse iPAddress2.ToString.Length < address.Length Then
                         address = iPAddress2.ToString
                     End If
                 Next

@@ -121,7 +121,7 @@ shoujian:
             Dim gonghao As String = ""
             Dim beizhu2 As String = ""
             Dim beizhu As String = ""
-            Dim time2 As String = ""
+            Dim time2 As String = DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss")
 
             Dim shuliang As String = Me.TextBox1统计数量.Text
             Dim churuku As String = ComboBox1出入库.Text.Trim

@@ -97,16 +97,17 @@ Partial Public Class Form1
                 ' and Bhao are added as a pair, and if the first ALTER fails the second is not
                 ' tried.
                 If Not (ListBox1产品.Items.Contains("Ghao")) Then
-                    Dim cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
-                    Dim comm As New OleDbCommand
-                    comm.CommandText = "ALTER TABLE [danhao] add [Ghao]  nVarChar(250) "
-                    comm.Connection = cnn
-                    cnn.Open()
-                    comm.ExecuteNonQuery()
-                    comm.CommandText = "ALTER TABLE [danhao] add [Bhao] nVarChar(250)"
-                    comm.Connection = cnn
-                    comm.ExecuteNonQuery()
-                    cnn.Close()
+                    Using cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
+                        Dim comm As New OleDbCommand
+                        comm.CommandText = "ALTER TABLE [danhao] add [Ghao]  nVarChar(250) "
+                        comm.Connection = cnn
+                        cnn.Open()
+                        comm.ExecuteNonQuery()
+                        comm.CommandText = "ALTER TABLE [danhao] add [Bhao] nVarChar(250)"
+                        comm.Connection = cnn
+                        comm.ExecuteNonQuery()
+                        cnn.Close()
+                    End Using
                 End If
             Catch ex As Exception
                 AppUtilities.ShowErrorMsg(ex)
@@ -114,16 +115,17 @@ Partial Public Class Form1
 
             Try
                 If Not (ListBox1产品.Items.Contains("beizhu2")) Then
-                    Dim cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
-                    Dim comm As New OleDbCommand
-                    comm.CommandText = "ALTER TABLE [danhao] add [beizhu2]  nVarChar(250) "
-                    comm.Connection = cnn
-                    cnn.Open()
-                    comm.ExecuteNonQuery()
-                    comm.CommandText = "ALTER TABLE [danhao] add [Time2] Time"
-                    comm.Connection = cnn
-                    comm.ExecuteNonQuery()
-                    cnn.Close()
+                    Using cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
+                        Dim comm As New OleDbCommand
+                        comm.CommandText = "ALTER TABLE [danhao] add [beizhu2]  nVarChar(250) "
+                        comm.Connection = cnn
+                        cnn.Open()
+                        comm.ExecuteNonQuery()
+                        comm.CommandText = "ALTER TABLE [danhao] add [Time2] Time"
+                        comm.Connection = cnn
+                        comm.ExecuteNonQuery()
+                        cnn.Close()
+                    End Using
                     ListBox1产品.Items.Add("beizhu2")
                 End If
             Catch ex As Exception
@@ -131,13 +133,14 @@ Partial Public Class Form1
             End Try
             Try
                 If Not (ListBox1产品.Items.Contains("shuliang")) Then
-                    Dim cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
-                    Dim comm As New OleDbCommand
-                    comm.CommandText = "ALTER TABLE [danhao] add [shuliang]  Double "
-                    comm.Connection = cnn
-                    cnn.Open()
-                    comm.ExecuteNonQuery()
-                    cnn.Close()
+                    Using cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
+                        Dim comm As New OleDbCommand
+                        comm.CommandText = "ALTER TABLE [danhao] add [shuliang]  Double "
+                        comm.Connection = cnn
+                        cnn.Open()
+                        comm.ExecuteNonQuery()
+                        cnn.Close()
+                    End Using
                 End If
             Catch ex As Exception
                 AppUtilities.ShowErrorMsg(ex)
@@ -145,16 +148,17 @@ Partial Public Class Form1
 
             Try
                 If Not (ListBox1产品.Items.Contains("beizhu2")) Then
-                    Dim cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
-                    Dim comm As New OleDbCommand
-                    comm.CommandText = "ALTER TABLE [danhao] add [beizhu2]  nVarChar(250) "
-                    comm.Connection = cnn
-                    cnn.Open()
-                    comm.ExecuteNonQuery()
-                    comm.CommandText = "ALTER TABLE [danhao] add [Time2] Time"
-                    comm.Connection = cnn
-                    comm.ExecuteNonQuery()
-                    cnn.Close()
+                    Using cnn As New OleDbConnection(DatabaseHelper.GetConnectionString())
+                        Dim comm As New OleDbCommand
+                        comm.CommandText = "ALTER TABLE [danhao] add [beizhu2]  nVarChar(250) "
+                        comm.Connection = cnn
+                        cnn.Open()
+                        comm.ExecuteNonQuery()
+                        comm.CommandText = "ALTER TABLE [danhao] add [Time2] Time"
+                        comm.Connection = cnn
+                        comm.ExecuteNonQuery()
+                        cnn.Close()
+                    End Using
                 End If
             Catch ex As Exception
                 AppUtilities.ShowErrorMsg(ex)
@@ -163,15 +167,16 @@ Partial Public Class Form1
 
             Try
                 Dim sql As New System.Text.StringBuilder
-                Dim conn As New OleDbConnection
-                conn.ConnectionString = DatabaseHelper.GetConnectionString()
-                conn.Open()
-                sql.Append("select * from [tiaomashuju]")
-                Dim comm As New OleDbCommand(sql.ToString, conn)
-                Dim da As New OleDbDataAdapter(comm)
-                Dim dt As New DataTable
-                da.Fill(dt)
-                conn.Close()
+                Using conn As New OleDbConnection
+                    conn.ConnectionString = DatabaseHelper.GetConnectionString()
+                    conn.Open()
+                    sql.Append("select * from [tiaomashuju]")
+                    Dim comm As New OleDbCommand(sql.ToString, conn)
+                    Dim da As New OleDbDataAdapter(comm)
+                    Dim dt As New DataTable
+                    da.Fill(dt)
+                    conn.Close()
+                End Using
             Catch
                 Dim conn As New OleDbConnection
                 conn.ConnectionString = DatabaseHelper.GetConnectionString()

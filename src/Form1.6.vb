@@ -244,7 +244,9 @@ zhucebiaoshiXXsudu1:
                         Listener = New TcpListener(ListenPort)
                         Listener.Start()
                         CameraEnabled = True
-                    Catch
+                    Catch ex As Exception
+                        AppUtilities.ShowErrorMsg(ex)
+                        Exit Sub
                     End Try
                 End If
                 If Ue = False Then Exit Sub

@@ -351,6 +351,7 @@ Partial Public Class Form1
 
                     e.Graphics.DrawString(strRowNumber, e.InheritedRowStyle.Font, b, e.RowBounds.Location.X, e.RowBounds.Location.Y + 5)
                     Dim sysbrush As SolidBrush = New SolidBrush(System.Drawing.Color.Red)
+                    sysbrush.Dispose()
                 End Using
             End If
         Catch

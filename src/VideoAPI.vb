@@ -25,4 +25,12 @@ Public Class VideoAPI
     <DllImport("user32.dll")>
     Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Boolean
     End Function
+
+    <DllImport("user32.dll")>
+    Public Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As IntPtr) As Boolean
+    End Function
+
+    <DllImport("user32.dll")>
+    Public Shared Function DestroyWindow(ByVal hWnd As IntPtr) As Boolean
+    End Function
 End Class

@@ -79,7 +79,7 @@ Public Class 摄像头识别
                             scanResult = outputLine.Replace("QR-Code:", "")
                         ElseIf outputLine.Contains(":") Then
                             Dim parts() As String = outputLine.Split(":")
-                            scanResult = parts(1)
+                            scanResult = outputLine.Substring(parts(0).Length + 1)
                         End If
                     End If
                     If scanResult <> "" Then
@@ -159,7 +159,8 @@ Public Class 摄像头识别
                     Process.Start(条码)
                 End If
                 If My.Computer.FileSystem.FileExists(条码) Then
-                    Process.Start(条码)
+                    ' A file is shown in its folder, not run: a printed code must not start a program.
+                    Process.Start("explorer.exe", "/select,""" & 条码 & """")
                 End If
             End If
         Catch ex As Exception
@@ -292,7 +293,6 @@ Public Class 摄像头识别
         Catch ex As Exception
             AppUtilities.程序日志(ex)
         End Try
-        Process.GetCurrentProcess.Kill()
 
 
     End Sub

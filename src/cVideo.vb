@@ -38,12 +38,13 @@ Public Class cVideo
 
     Public Sub CloseWebcam()
         VideoAPI.SendMessage(m_InstanceHandle, VideoAPI.WM_CAP_DRIVER_DISCONNECT, 0, 0)
+        VideoAPI.DestroyWindow(m_InstanceHandle)
     End Sub
 
     Public Sub GrabImage(ByVal hWnd As IntPtr, ByVal path As String)
         Dim pathPtr As IntPtr = Runtime.InteropServices.Marshal.StringToHGlobalAnsi(path)
 
-        VideoAPI.SendMessage(m_InstanceHandle, VideoAPI.WM_CAP_SAVEDIB, 0, pathPtr.ToInt32())
+        VideoAPI.SendMessage(m_InstanceHandle, VideoAPI.WM_CAP_SAVEDIB, 0, pathPtr)
         ' SendMessage waits for the save, so freeing the string afterwards is in order.
         Runtime.InteropServices.Marshal.FreeHGlobal(pathPtr)
 

@@ -11,6 +11,7 @@ Imports Mono.Data.Sqlite
 
 Namespace Global.System.Data.OleDb
     Public Class OleDbConnection
+        Implements IDisposable
         Public Property ConnectionString As String
         Friend Sqlite As SqliteConnection
 
@@ -32,6 +33,10 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             If Sqlite IsNot Nothing Then Sqlite.Close()
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Close()
         End Sub
     End Class
 

@@ -79,6 +79,9 @@ Module Harness
                  Next
                  Global.恒源安卓电脑条码扫描器.My.MyProject.Forms.Form1 = Nothing
              End Sub)
+        ' Mono takes a disposed window off the display a moment later; what a test asks the display
+        ' must not see the last test's window.
+        WaitFor(Function() Xdotool("search --onlyvisible --name V5\.2") = "")
     End Sub
 
     ''' <summary>

@@ -32,6 +32,9 @@ Public Class JobTests
         Assert.Equal("状态：A100", OnUi(Function() main.ToolStripStatusLabel1状态.Text))
         Assert.Equal(1, OnUi(Function() main.DataGridView1.Rows.Count))
         Assert.Equal(CStr(port), Setting("AutoInquirytimePort"))
+        ' A scan without its time is stored at the time it comes.
+        Assert.Equal("OK:A101", Scan(port, "A101&Ghao=G7&Bhao=B8&Beizhu=note&churuku=&shuliang="))
+        Assert.InRange(CDate(Rows("SELECT * FROM [danhao] ORDER BY id")(1)("Time2")), DateTime.Now.AddMinutes(-1), DateTime.Now)
     End Sub
 
     <Fact>
@@ -50,11 +53,16 @@ Public Class JobTests
         Dim port = FreePort()
         OnUi(Sub() main.TextBox1本机开放端口.Text = CStr(port))
         Dim address As String = ""
+        Dim shown As Form = Nothing
         Answer(Sub() Raise(main.LinkLabel1测试, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(main.LinkLabel1测试.Links(0))),
                Sub(dialog)
+                   shown = dialog
                    address = CType(dialog, Form2_测试).TextBox1.Text & ":" & CType(dialog, Form2_测试).端口
                    dialog.Close()
                End Sub)
+        ' A closed dialog stays undisposed; Mono's finalizer of its browser would stop the browser of
+        ' a main window that a later test opens.
+        OnUi(Sub() shown.Dispose())
         Assert.Equal(main.TextBox1本机局域网IP.Text & ":" & port, address)
         Assert.Equal("OK:TestOK", Scan(port, "TestOK&Ghao=123&Bhao=ABc"))
         Assert.Equal("连接成功-安卓电脑条码扫描器", OnUi(Function() main.TrayIcon.BalloonTipTitle))
@@ -99,6 +107,17 @@ Public Class JobTests
         Assert.Equal({"5901234123457", "http://www.example.com/scan?id=7"}, Rows("SELECT * FROM [danhao] ORDER BY id").Cast(Of DataRow).Select(Function(r) r("danhao")))
         Assert.Equal("http://www.example.com/scan?id=7", OnUi(Function() main.TextBox1本次扫描结果摄像头.Text))
         Assert.Contains("处理扫描结果", ErrorLog())
+        ' A code that names a local program is stored, and the program is not run.
+        Dim camera = OnUi(Function() Application.OpenForms.OfType(Of 摄像头识别).First)
+        File.Delete(InFolder("opened.ran"))
+        File.WriteAllText(InFolder("opened"), "#!/bin/sh" & vbLf & "touch ""$0.ran""" & vbLf)
+        Process.Start("chmod", "+x " & InFolder("opened")).WaitForExit()
+        OnUi(Sub() camera.GetType.GetMethod("处理扫描结果", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(camera, {InFolder("opened")}))
+        Threading.Thread.Sleep(2000)
+        Assert.False(File.Exists(InFolder("opened.ran")))
+        ' Closing the camera window leaves the program running, with the history refreshed.
+        OnUi(Sub() camera.Close())
+        Assert.Equal(3, OnUi(Function() main.DataGridView1.Rows.Count))
     End Sub
 
     <Fact>
