@@ -20,7 +20,7 @@ ReStart:
                 GoTo ReStart
             End If
 
-            Dim bytes(&H3FF) As Byte
+            Dim bytes(1023) As Byte
             Try
                 socket.Receive(bytes, bytes.Length, SocketFlags.None)
             Catch
@@ -29,7 +29,7 @@ ReStart:
             If s.Contains("?action") And s.ToLower.Contains("http") Then
                 s = AppUtilities.Jiexi("action=", "HTTP", s).Trim
                 s = s.Replace("%20", " ").Replace("%26", "&").Replace("%25", "%").Replace("%23", "#").Replace("%40", "@").Replace("%24", "$").Replace("%5E", "^").Replace("%3D", "=").Replace("%2B", "+").Replace("%5B", "[").Replace("%5D", "]").Replace("%7B", "{").Replace("%7D", "}").Replace("%5C", "\").Replace("%3A", ":").Replace("%2F", "/").Replace("%60", "`").Trim
-                If s.ToString.Trim = "" Then GoTo shoujian
+                If s.Trim = "" Then GoTo shoujian
                 If s.Contains("hujiaozhuji") Then
                     SendTextResponse(socket, "OK:yunxulianjie", "200 OK", "text/html")
                     s = s.Replace("&", "")
@@ -47,14 +47,14 @@ ReStart:
                                                 End Sub))
                 Else
                     Me.SendTextResponse(socket, "OK:" & AppUtilities.Jiexi("action=", "&Ghao", "action=" & s), "200 OK", "text/html")
-                    Me.Invoke(New ScanCodeHandler(AddressOf Me.ProcessScanData), New Object() {s.ToString()})
+                    Me.Invoke(New ScanCodeHandler(AddressOf Me.ProcessScanData), New Object() {s})
                 End If
             End If
 shoujian:
             socket.Close()
             GoTo ReStart
-        Catch exception1 As Exception
-            AppUtilities.程序日志(exception1)
+        Catch ex As Exception
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
@@ -68,7 +68,7 @@ shoujian:
 
     Private Sub SendRawResponse(ByVal client As Socket, ByVal body As Byte(), ByVal status As String, ByVal contentType As String)
         Try
-            Dim bytes As Byte() = Me.TextEncoding.GetBytes(Convert.ToString("HTTP/1.1 ") & status & vbCrLf & "Server: Simple Web Server" & vbCrLf & "Content-Length: " & body.Length.ToString & vbCrLf & "Connection: close" & vbCrLf & "Content-Type: " & contentType & vbCrLf & vbCrLf)
+            Dim bytes As Byte() = Me.TextEncoding.GetBytes("HTTP/1.1 " & status & vbCrLf & "Server: Simple Web Server" & vbCrLf & "Content-Length: " & body.Length.ToString & vbCrLf & "Connection: close" & vbCrLf & "Content-Type: " & contentType & vbCrLf & vbCrLf)
             client.Send(bytes)
             client.Send(body)
             client.Close()
@@ -76,21 +76,21 @@ shoujian:
         End Try
     End Sub
 
-    Public Function MyUrlDeCode(ByVal str As String, ByVal encoding__1 As Encoding) As String
-        If encoding__1 Is Nothing Then
+    Public Function MyUrlDeCode(ByVal str As String, ByVal charset As Encoding) As String
+        If charset Is Nothing Then
             Dim enc As Encoding = Encoding.UTF8  '首先用utf-8进行解码
             Dim code = HttpUtility.UrlDecode(str.ToUpper(), enc)
             Dim encode = HttpUtility.UrlEncode(code, enc).ToUpper()
 
             If str = encode Then '如果两者相等，说明用utf-8解码后的结果再用utf-8编码，与原始字符串相等，则说明是utf-8解码
-                encoding__1 = Encoding.UTF8
+                charset = Encoding.UTF8
             Else '否则，说明需要中文GB2312解码
-                encoding__1 = Encoding.GetEncoding("gb2312")
+                charset = Encoding.GetEncoding("gb2312")
             End If
 
         End If
 
-        Return HttpUtility.UrlDecode(str, encoding__1)
+        Return HttpUtility.UrlDecode(str, charset)
     End Function
 
     Private Shared Function SqlText(ByVal value As String) As String
@@ -180,7 +180,7 @@ shoujian:
                 Select Case ComboBox1判断.SelectedIndex
                     Case 1
                         If TextBox1判断.Text.Trim = "" Then TextBox1判断.Text = 13
-                        Select Case danhao.ToString.Length
+                        Select Case danhao.Length
                             Case TextBox1判断.Text
                             Case Else
                                 TrayIcon.BalloonTipIcon = ToolTipIcon.Info
@@ -190,7 +190,7 @@ shoujian:
                                 Exit Sub
                         End Select
                     Case 2
-                        Select Case danhao.ToString.Contains(TextBox1判断.Text)
+                        Select Case danhao.Contains(TextBox1判断.Text)
                             Case True
                             Case Else
                                 TrayIcon.BalloonTipIcon = ToolTipIcon.Info
@@ -279,8 +279,8 @@ shoujian:
                 Exit Sub
             End If
 
-        Catch exception1 As Exception
-            AppUtilities.程序日志(exception1)
+        Catch ex As Exception
+            AppUtilities.程序日志(ex)
         End Try
     End Sub
 
@@ -325,16 +325,6 @@ shoujian:
         End Try
     End Sub
 
-    Private Shared Function AssignAndReturn(Of T)(ByRef target As T, value As T) As T
-        Dim result As T
-        Try
-            target = value
-            result = value
-        Catch
-        End Try
-        Return result
-    End Function
-
     Public Sub SendToBrowser(sData As String, ByRef mySocket As Socket)
         Try
             Me.SendToBrowser(System.Text.Encoding.ASCII.GetBytes(sData), mySocket)
@@ -346,8 +336,7 @@ shoujian:
         Dim pNumBytes As Integer = 0
         Try
             If mySocket.Connected Then
-                If AssignAndReturn(pNumBytes, mySocket.Send(bSendData, bSendData.Length, SocketFlags.None)) = -1 Then
-                End If
+                pNumBytes = mySocket.Send(bSendData, bSendData.Length, SocketFlags.None)
             End If
         Catch ex As Exception
             AppUtilities.程序日志(ex)
