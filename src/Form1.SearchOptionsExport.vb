@@ -361,23 +361,23 @@ Partial Public Class Form1
 
 
     ''' <summary>
-    ''' Writes the grid as tab-separated text. int_3 picks the dialog filter (1 = .xls, 2 = .txt),
-    ''' and int_4 picks the content (2 = only the 单号 column, 0 or 1 = every column). The .xls file
+    ''' Writes the grid as tab-separated text. 文件类型 picks the dialog filter (1 = .xls, 2 = .txt),
+    ''' and 导出模式 picks the content (2 = only the 单号 column, 0 or 1 = every column). The .xls file
     ''' is plain tab-separated text, not a workbook. Other combinations leave the dialog without a
     ''' filter.
     ''' </summary>
-    Private Sub ExportGridToFile(ByVal dataGridView_0 As System.Windows.Forms.DataGridView, ByVal int_3 As Integer, ByVal int_4 As Integer)
+    Private Sub ExportGridToFile(ByVal dgv As System.Windows.Forms.DataGridView, ByVal 文件类型 As Integer, ByVal 导出模式 As Integer)
 
         Try
             Dim saveFileDialog As New SaveFileDialog
 
-            If int_3 = 1 AndAlso (int_4 = 0 Or int_4 = 2) Then
+            If 文件类型 = 1 AndAlso (导出模式 = 0 Or 导出模式 = 2) Then
                 saveFileDialog.Filter = "Execl files (*.xls)|*.xls" '设置弹出后贴切的文件类型
                 saveFileDialog.Title = "保存为Excel文件"
             End If
 
 
-            If int_3 = 2 AndAlso (int_4 = 1 Or int_4 = 2) Then
+            If 文件类型 = 2 AndAlso (导出模式 = 1 Or 导出模式 = 2) Then
                 saveFileDialog.Filter = "TXT files (*.txt)|*.txt" '设置弹出后贴切的文件类型
                 saveFileDialog.Title = "保存为TXT文件"
             End If
@@ -386,26 +386,26 @@ Partial Public Class Form1
             saveFileDialog.RestoreDirectory = True
             saveFileDialog.CreatePrompt = True
 
-            Dim str_import_str2 As String = ""
+            Dim filePath As String = ""
 
             If saveFileDialog.ShowDialog() = DialogResult.OK Then
                 Dim stream As Stream = saveFileDialog.OpenFile()
-                str_import_str2 = saveFileDialog.FileName
+                filePath = saveFileDialog.FileName
                 ' Encoding 0 is the system default ANSI code page, so the file opens correctly in
                 ' Excel or Notepad on a machine with the same regional settings.
                 Dim streamWriter As New StreamWriter(stream, System.Text.Encoding.GetEncoding(0))
                 Dim str As String = ""
                 Try
 
-                    If int_4 = 2 Then
-                        str = dataGridView_0.Columns("Column1单号").HeaderText.ToString
+                    If 导出模式 = 2 Then
+                        str = dgv.Columns("Column1单号").HeaderText.ToString
                     Else
                         Dim j As Integer = 0
-                        For j = 0 To dataGridView_0.ColumnCount - 1
+                        For j = 0 To dgv.ColumnCount - 1
                             If j > 0 Then
                                 str = str & vbTab
                             End If
-                            str &= dataGridView_0.Columns(j).HeaderText.ToString
+                            str &= dgv.Columns(j).HeaderText.ToString
                         Next
                     End If
                     streamWriter.WriteLine(str)
@@ -414,27 +414,27 @@ Partial Public Class Form1
                     context.Owner = Me
                     ' context.Progress is the row index being written and also drives the progress
                     ' bar through UpdateProgress.
-                    Dim lastRow As Integer = dataGridView_0.Rows.Count - 1
+                    Dim lastRow As Integer = dgv.Rows.Count - 1
                     context.Progress = 0
                     While context.Progress <= lastRow
                         Dim strr As String = ""
-                        If int_4 = 2 Then
-                            If dataGridView_0.Rows(context.Progress).Cells("Column1单号").Value Is Nothing Then
+                        If 导出模式 = 2 Then
+                            If dgv.Rows(context.Progress).Cells("Column1单号").Value Is Nothing Then
                                 strr = strr & ""
                             Else
-                                strr = dataGridView_0.Rows(context.Progress).Cells("Column1单号").Value.ToString.Trim
+                                strr = dgv.Rows(context.Progress).Cells("Column1单号").Value.ToString.Trim
                             End If
                         Else
-                            For l As Integer = 0 To dataGridView_0.Columns.Count - 1
+                            For l As Integer = 0 To dgv.Columns.Count - 1
                                 If l > 0 Then
                                     strr = strr & vbTab
                                 End If
                                 ' Empty cells become empty fields so the tab positions stay
                                 ' aligned with the header.
-                                If dataGridView_0.Rows(context.Progress).Cells(l).Value Is Nothing Then
+                                If dgv.Rows(context.Progress).Cells(l).Value Is Nothing Then
                                     strr = strr & ""
                                 Else
-                                    strr = strr & dataGridView_0.Rows(context.Progress).Cells(l).Value.ToString.Trim
+                                    strr = strr & dgv.Rows(context.Progress).Cells(l).Value.ToString.Trim
                                 End If
                             Next
                         End If
@@ -451,7 +451,7 @@ Partial Public Class Form1
                     stream.Close()
                     If MsgBox("导出成功，是否打开导出文件？", MsgBoxStyle.YesNo, "导出成功") = MsgBoxResult.Yes Then
 
-                        Process.Start(str_import_str2)
+                        Process.Start(filePath)
                     End If
                 Catch ex As Exception
                     程序日志(ex)
@@ -473,15 +473,15 @@ Partial Public Class Form1
     End Sub
 
 
-    Private Sub ApplyGridLayout1()
+    Private Sub ExportExcelFile()
         ExportGridToFile(DataGridView1, 1, 0)
     End Sub
 
-    Private Sub ApplyGridLayout2()
+    Private Sub ExportTextFile()
         ExportGridToFile(DataGridView1, 2, 1)
     End Sub
 
-    Private Sub ApplyGridLayout3()
+    Private Sub ExportCodeTextFile()
         ExportGridToFile(DataGridView1, 2, 2)
     End Sub
 
@@ -492,7 +492,7 @@ Partial Public Class Form1
     Public Sub 导出线程()
 
         Try
-            Me.Invoke(New MethodInvoker(AddressOf Me.ApplyGridLayout1))
+            Me.Invoke(New MethodInvoker(AddressOf Me.ExportExcelFile))
         Catch
 
         End Try
@@ -502,7 +502,7 @@ Partial Public Class Form1
     Public Sub 导出线程1()
 
         Try
-            Me.Invoke(New MethodInvoker(AddressOf Me.ApplyGridLayout2))
+            Me.Invoke(New MethodInvoker(AddressOf Me.ExportTextFile))
         Catch
 
         End Try
@@ -512,7 +512,7 @@ Partial Public Class Form1
     Public Sub 导出线程2()
 
         Try
-            Me.Invoke(New MethodInvoker(AddressOf Me.ApplyGridLayout3))
+            Me.Invoke(New MethodInvoker(AddressOf Me.ExportCodeTextFile))
         Catch
 
         End Try
