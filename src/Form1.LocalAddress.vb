@@ -12,19 +12,16 @@ Partial Public Class Form1
     Private Shared Function GetLocalIpAddress() As String
         Try
             Dim hostName As String = System.Net.Dns.GetHostName
-            Dim iPHostEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(hostName)
-            If iPHostEntry.AddressList.Length > 1 Then
+            Dim hostEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(hostName)
+            If hostEntry.AddressList.Length > 1 Then
                 ' The seed is only a placeholder: the first address replaces it, and a later one
                 ' only when it is shorter, so the shortest address of the host is returned.
                 Dim address As String = "255.255.255.255"
-                Dim iPAddress() As System.Net.IPAddress = iPHostEntry.AddressList
-                Dim iPAddress2 As System.Net.IPAddress
-
-                For Each iPAddress2 In iPAddress
+                For Each candidate As System.Net.IPAddress In hostEntry.AddressList
                     ' The comparison is strict, so among addresses of equal length the first one
                     ' in AddressList is kept.
-                    If address = "255.255.255.255" OrElse iPAddress2.ToString.Length < address.Length Then
-                        address = iPAddress2.ToString
+                    If address = "255.255.255.255" OrElse candidate.ToString.Length < address.Length Then
+                        address = candidate.ToString
                     End If
                 Next
 
@@ -32,7 +29,7 @@ Partial Public Class Form1
             Else
                 ' This branch also covers an empty AddressList. Index 0 then throws, and the Catch
                 ' below handles it.
-                GetLocalIpAddress = iPHostEntry.AddressList(0).ToString
+                GetLocalIpAddress = hostEntry.AddressList(0).ToString
             End If
         Catch ex As Exception
             ' The exception is handled here rather than rethrown, so callers must be ready for a

@@ -146,10 +146,10 @@ Public Class 摄像头识别
             End If
             Dim r As New System.Text.RegularExpressions.Regex("((http|https):(\/\/|\\\\)){0,}((\w)+[.]{1,}([\~]*))(.*[\x00-\xff])")
             If caozuo AndAlso r.IsMatch(条码) AndAlso Form1.CheckBox1直接打开二维码网址.Checked Then
-                Dim y1 As String = r.Match(条码).ToString
+                Dim 网址文本 As String = r.Match(条码).ToString
                 Dim 网址 As Uri = Nothing
-                If Not Uri.TryCreate(y1, UriKind.Absolute, 网址) OrElse (网址.Scheme <> Uri.UriSchemeHttp AndAlso 网址.Scheme <> Uri.UriSchemeHttps) Then
-                    Uri.TryCreate("http://" & y1, UriKind.Absolute, 网址)
+                If Not Uri.TryCreate(网址文本, UriKind.Absolute, 网址) OrElse (网址.Scheme <> Uri.UriSchemeHttp AndAlso 网址.Scheme <> Uri.UriSchemeHttps) Then
+                    Uri.TryCreate("http://" & 网址文本, UriKind.Absolute, 网址)
                 End If
                 If 网址 IsNot Nothing AndAlso (网址.Scheme = Uri.UriSchemeHttp OrElse 网址.Scheme = Uri.UriSchemeHttps) Then
                     Process.Start(网址.AbsoluteUri)
@@ -174,22 +174,22 @@ Public Class 摄像头识别
     Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Timer1.Tick
         Try
             If windowEmbedded = False Then
-                Dim v As Boolean = False
+                Dim scannerRunning As Boolean = False
                 Try
                     Dim processes As Process() = Process.GetProcesses
                     For Each proc As Process In processes
 
                         Try
-                            If proc.ProcessName = "zbarcam.dat" Or proc.ProcessName = "cmd.exe" Then v = True
+                            If proc.ProcessName = "zbarcam.dat" Or proc.ProcessName = "cmd.exe" Then scannerRunning = True
                         Catch
                         End Try
 
                     Next
                 Catch
                 End Try
-                If v = False Then
+                If scannerRunning = False Then
                     '没有进程启动
-                    委托11()
+                    启动扫描线程()
 
                 End If
             End If
@@ -201,7 +201,7 @@ Public Class 摄像头识别
     Private Sub 摄像头识别_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
         Try
-            委托11()
+            启动扫描线程()
 
             Timer1监控摄像头.Enabled = True
             Timer1监控摄像头.Interval = 500
@@ -218,7 +218,7 @@ Public Class 摄像头识别
         End Try
     End Sub
 
-    Public Sub 委托11()
+    Public Sub 启动扫描线程()
         Dim thread As New System.Threading.Thread(AddressOf RunZbarScanner)
         thread.IsBackground = True
         thread.Start()
