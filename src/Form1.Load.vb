@@ -6,7 +6,7 @@ Partial Public Class Form1
 
     Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Mono raises Load again when ShowInTaskbar changes; the start runs once.
-        If IsListening Then Exit Sub
+        If IsLoaded Then Exit Sub
         Try
             Dim f2 = New 程序启动()
             f2.Show()
@@ -27,8 +27,8 @@ Partial Public Class Form1
                 System.IO.File.Delete(AppUtilities.AppPath + "\安卓电脑条码扫描器.exe")
             End If
             Dim myip As IPAddress = System.Net.Dns.Resolve(System.Net.Dns.GetHostName()).AddressList(0)
-            ScanBuffer = myip.ToString()
-            TextBox1本机局域网IP.Text = "http://" + ScanBuffer.Trim()
+            LocalAddress = myip.ToString()
+            TextBox1本机局域网IP.Text = "http://" + LocalAddress.Trim()
             DataGridView1.AutoGenerateColumns = False
             ' Saved values are strings. Assigning one to Checked or SelectedIndex relies on VB
             ' converting it, so "True"/"False" and whole numbers load correctly. Any other text,
@@ -303,7 +303,7 @@ Partial Public Class Form1
             f2.Refresh()
             f2.Close()
             ' Set only when every step above finished without throwing into the outer Catch.
-            IsListening = True
+            IsLoaded = True
         Catch ex As Exception
             AppUtilities.ShowErrorMsg(ex)
         End Try

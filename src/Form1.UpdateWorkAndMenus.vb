@@ -197,7 +197,7 @@ zhucebiaoshiXXsudu1:
     Private Sub Button1安卓开始工作_Click(sender As System.Object, e As System.EventArgs) Handles Button1安卓开始工作.Click
         Try
             AppUtilities.SetIni("config", "AutoInquirytimePort", TextBox1本机开放端口.Text, ConfigPath)
-            TextBox1本机局域网IP.Text = "http://" & ScanBuffer.Trim
+            TextBox1本机局域网IP.Text = "http://" & LocalAddress.Trim
             If TextBox1本机开放端口.Text.Trim = "" Then
                 MsgBox("请输入一个本机没有使用的端口.")
                 Exit Sub
@@ -225,12 +225,12 @@ zhucebiaoshiXXsudu1:
                     MsgBox("请输入一个本电脑没有使用的端口.")
                     Exit Sub
                 End If
-                If AppUtilities.TestPort(ListenPort) = True And ScanInputText <> TextBox1本机开放端口.Text.Trim Then
+                If AppUtilities.TestPort(ListenPort) = True And StartedPort <> TextBox1本机开放端口.Text.Trim Then
                     MsgBox("该端口被其它程序占用了,请更换别的端口号。")
                     Me.TextBox1本机开放端口.Focus()
                     Exit Sub
                 End If
-                ScanInputText = ListenPort
+                StartedPort = ListenPort
                 Dim Ue As Boolean = True
                 If AppUtilities.chengxuqidonguser = AppUtilities.JieMi("2xw06ZrL+DI=", AppUtilities.GetMiyao("YOUR_STRING_KEY")) Then
                     If AppUtilities.wenbenyesno = AppUtilities.JieMi("2xw06ZrL+DI=", AppUtilities.GetMiyao("YOUR_STRING_KEY")) Then
@@ -239,11 +239,11 @@ zhucebiaoshiXXsudu1:
                         Ue = True
                     End If
                 End If
-                If CameraEnabled = False Then
+                If ListenerCreated = False Then
                     Try
                         Listener = New TcpListener(ListenPort)
                         Listener.Start()
-                        CameraEnabled = True
+                        ListenerCreated = True
                     Catch ex As Exception
                         AppUtilities.ShowErrorMsg(ex)
                         Exit Sub
@@ -267,7 +267,7 @@ zhucebiaoshiXXsudu1:
                     ListenThread.IsBackground = True
                     ListenThread.Start()
                 End Try
-                ScanIntervalSeconds = 30
+                RestartCountdown = 30
                 Button1安卓开始工作.Text = "   工作中..."
                 Button1安卓开始工作.BackgroundImage = ResourceAssets.Green()
                 Button1安卓开始工作.Image = ResourceAssets.Rotate()
@@ -278,10 +278,10 @@ zhucebiaoshiXXsudu1:
     End Sub
     Private Sub CountdownTick(ByVal sender As Object, ByVal e As EventArgs) Handles TickTimer.Tick
         Try
-            If ScanIntervalSeconds < 1 Then
-                Button1安卓开始工作.Enabled = True : Button1安卓开始工作.Text = "开始工作" : TickTimer.Enabled = False : ScanIntervalSeconds = 30
+            If RestartCountdown < 1 Then
+                Button1安卓开始工作.Enabled = True : Button1安卓开始工作.Text = "开始工作" : TickTimer.Enabled = False : RestartCountdown = 30
             Else
-                ScanIntervalSeconds = ScanIntervalSeconds - 1 : Button1安卓开始工作.Text = "等待" & ScanIntervalSeconds & "秒再启动"
+                RestartCountdown = RestartCountdown - 1 : Button1安卓开始工作.Text = "等待" & RestartCountdown & "秒再启动"
             End If
         Catch
         End Try

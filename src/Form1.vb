@@ -129,14 +129,14 @@ Partial Public Class Form1
     ''' runs off the UI thread, so any control it touches must be reached through Invoke.
     ''' </summary>
     Dim ListenThread As New Thread(AddressOf StartListen)
-    Dim ScanBuffer As String = ""
+    Dim LocalAddress As String = ""
     Dim TextEncoding As Encoding = System.Text.Encoding.UTF8
     ''' <summary>
     ''' This holds DateTime.MinValue until it is assigned, so the first elapsed-time check against
     ''' it sees a very large gap.
     ''' </summary>
     Dim _lastScanTime As DateTime
-    Dim IsListening As Boolean = False
+    Dim IsLoaded As Boolean = False
     Dim _barCodeHook As New 恒源安卓电脑条码扫描器.SaomiaoTest2.BardCodeHooK()
     ''' <summary>
     ''' Windows file APIs accept the forward slash, so this resolves to UserConfig.ini beside the
@@ -153,10 +153,10 @@ Partial Public Class Form1
     Dim ScanResultFile As String = ""
 
     Dim SnFilePath As String = AppUtilities.AppPath & "\zbarcam\SN.txt"
-    Dim CameraEnabled As Boolean = False
+    Dim ListenerCreated As Boolean = False
     Dim IsWorking As Boolean = False
-    Dim ScanInputText As String = ""
-    Dim ScanIntervalSeconds As Integer = 30
+    Dim StartedPort As String = ""
+    Dim RestartCountdown As Integer = 30
     Dim ScannerProcess As Process = New Process
 
     Dim WindowHandle As IntPtr
