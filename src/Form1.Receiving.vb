@@ -333,10 +333,9 @@ shoujian:
     End Sub
 
     Public Sub SendToBrowser(bSendData As Byte(), ByRef mySocket As Socket)
-        Dim pNumBytes As Integer = 0
         Try
             If mySocket.Connected Then
-                pNumBytes = mySocket.Send(bSendData, bSendData.Length, SocketFlags.None)
+                mySocket.Send(bSendData, bSendData.Length, SocketFlags.None)
             End If
         Catch ex As Exception
             AppUtilities.程序日志(ex)

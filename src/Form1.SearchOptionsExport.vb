@@ -350,8 +350,6 @@ Partial Public Class Form1
                     Dim strRowNumber As String = rowIdx.ToString
 
                     e.Graphics.DrawString(strRowNumber, e.InheritedRowStyle.Font, b, e.RowBounds.Location.X, e.RowBounds.Location.Y + 5)
-                    Dim sysbrush As SolidBrush = New SolidBrush(System.Drawing.Color.Red)
-                    sysbrush.Dispose()
                 End Using
             End If
         Catch
